@@ -1,6 +1,5 @@
 Imports System.Net.Http
 Imports System.Threading
-Imports ZedGraph
 Imports Newtonsoft.Json
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
