@@ -9,19 +9,30 @@ Imports System.Threading
 Public Module Ui
     Private host As Control
     Private ReadOnly gate As New Object
+    ''' <summary>The captions of the message boxes the program showed; each is answered at once.</summary>
+    Public ReadOnly DialogCaptions As New List(Of String)
 
     Private Sub Start()
         Dim ready As New ManualResetEventSlim()
         Dim thread As New Thread(New ThreadStart(Sub()
-                                     host = New Control()
-                                     host.CreateControl()
-                                     ready.Set()
-                                     Application.Run()
-                                 End Sub))
+                                                     host = New Control()
+                                                     host.CreateControl()
+                                                     Dim dismiss As New System.Windows.Forms.Timer With {.Interval = 200, .Enabled = True}
+                                                     AddHandler dismiss.Tick, AddressOf DismissMessageBoxes
+                                                     ready.Set()
+                                                     Application.Run()
+                                                 End Sub))
         thread.SetApartmentState(ApartmentState.STA)
         thread.IsBackground = True
         thread.Start()
         ready.Wait()
+    End Sub
+
+    Private Sub DismissMessageBoxes(sender As Object, e As EventArgs)
+        For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name.Contains("MessageBox")).ToList()
+            DialogCaptions.Add(box.Text)
+            box.Close()
+        Next
     End Sub
 
     Public Function Run(Of T)(work As Func(Of T)) As T
