@@ -81,8 +81,32 @@ Public Class Frm_WSPRextract
         Stats.Show()
     End Sub
 
+    ''' <summary>
+    ''' Fetches the spots of both calls for the set period and opens Compare_Spots once both
+    ''' tables are filled (the fetchers return at their first await), or after 30 seconds.
+    ''' </summary>
     Private Sub CompareSpotsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CompareSpotsToolStripMenuItem.Click
-        Compare_Spots.Show()
+        Dim WQ As New Class_Create_WSPR_queries
+        Dim WC As New Class_WSPR_Calculations
+        Dim fromTime As Date = WC.calculateFromTime(Format(sysSet.startDate, "yyyy-MM-dd") & " " & sysSet.startTimeStr)
+        Dim toTime As Date = WC.calculateToTime(Format(sysSet.endDate, "yyyy-MM-dd") & " " & sysSet.endTimeStr)
+        Dim conditionals As String = WQ.addAllConditionals_NEW(sysSet.SNRmax, sysSet.SNRmin, sysSet.BandIndex)
+        If Compare_Spots.Visible Then Compare_Spots.Close()
+        WSPRComp_Table_Main.Clear()
+        WSPRComp_Table_Comp.Clear()
+        NewShortTermCompare()
+        Compare_Spots.getCompareSpotsMain(WQ.createSpotsQuery_Comp(MainCall, fromTime, toTime, sysSet.minKMtoRep) & conditionals)
+        Compare_Spots.getCompareSpotsComp(WQ.createSpotsQuery_Comp(CompCall, fromTime, toTime, sysSet.minKMtoRep) & conditionals)
+        Dim deadline As Date = Now.AddSeconds(30)
+        Do While (WSPRComp_Table_Main.Rows.Count = 0 Or WSPRComp_Table_Comp.Rows.Count = 0) And Now < deadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        If WSPRComp_Table_Main.Rows.Count = 0 Or WSPRComp_Table_Comp.Rows.Count = 0 Then
+            MsgBox("No spots of both call signs to compare")
+        Else
+            Compare_Spots.Show()
+        End If
     End Sub
 
     Private Sub TwoTablesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TwoTablesToolStripMenuItem.Click

@@ -909,7 +909,7 @@ jump5:
         pattern = "(.+?)[\r\n]"
         i = 0
 
-        Await Task.Run(AddressOf bg)
+        bg()
 
         ' Start with calculating the Sunspots numbers
         ' The Sunspots are only updated once a day.
