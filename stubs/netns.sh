@@ -52,9 +52,12 @@ up() {
     else
         down > /dev/null
         local proj=$HERE/WsprLiveServer
+        # Mono's SmtpClient speaks TLS 1.0 only, which OpenSSL 3 refuses unless told otherwise (this process only).
+        printf 'openssl_conf = init\n[init]\nssl_conf = ssl\n[ssl]\nsystem_default = tls\n[tls]\nMinProtocol = TLSv1\nCipherString = DEFAULT:@SECLEVEL=0\n' \
+            > "$STATE/openssl.cnf"
         dotnet build -c Release -nologo -v q "$proj/WsprLiveServer.vbproj" > "$STATE/build.log" 2>&1 \
             || { tail -30 "$STATE/build.log" >&2; echo "netns.sh: building the server failed" >&2; exit 1; }
-        ip netns exec $NS setsid dotnet "$proj/bin/Release/net10.0/WsprLiveServer.dll" --data "$HERE/data" \
+        OPENSSL_CONF="$STATE/openssl.cnf" ip netns exec $NS setsid dotnet "$proj/bin/Release/net10.0/WsprLiveServer.dll" --data "$HERE/data" \
             --cert "$STATE/server.pem" --key "$STATE/server.key" >> "$STATE/server.log" 2>&1 < /dev/null &
         echo $! > "$PIDFILE"
         local i

@@ -13,6 +13,7 @@ Imports System.IO
 Imports System.Net
 Imports System.Net.Security
 Imports System.Net.Sockets
+Imports System.Security.Authentication
 Imports System.Security.Cryptography.X509Certificates
 Imports System.Text
 Imports System.Text.RegularExpressions
@@ -150,9 +151,16 @@ Module Program
         Return Encoding.UTF8.GetString(buf.ToArray())
     End Function
 
+    ' TLS 1.0 to 1.3: Mono's SmtpClient asks for TLS 1.0 only. OpenSSL 3 also needs MinProtocol = TLSv1 and
+    ' SECLEVEL=0 in the OPENSSL_CONF that netns.sh gives this process.
+#Disable Warning SYSLIB0039
+    Private ReadOnly Protocols As SslProtocols = SslProtocols.Tls Or
+        SslProtocols.Tls11 Or SslProtocols.Tls12 Or SslProtocols.Tls13
+#Enable Warning SYSLIB0039
+
     Friend Async Function StartTlsAsync(s As Stream) As Task(Of SslStream)
         Dim ssl As New SslStream(s, False)
-        Await ssl.AuthenticateAsServerAsync(Cert, False, System.Security.Authentication.SslProtocols.None, False)
+        Await ssl.AuthenticateAsServerAsync(Cert, False, Protocols, False)
         Return ssl
     End Function
 
@@ -196,7 +204,7 @@ Module Program
                     Else
                         status = 404 : body = Encoding.UTF8.GetBytes("Not found: " & urlPath & vbLf)
                     End If
-                    Dim head = $"HTTP/1.1 {status} {If(status = 200, "OK", If(status = 400, "Bad Request", "Error"))}" & vbCrLf &
+                    Dim head = $"HTTP/1.1 {status} {If(status = 200, "OK", If(status = 400, "Bad Request", If(status = 404, "Not Found", "Method Not Allowed")))}" & vbCrLf &
                                $"Content-Type: {contentType}" & vbCrLf & $"Content-Length: {body.Length}" & vbCrLf &
                                "Connection: close" & vbCrLf & vbCrLf
                     Dim hb = Encoding.ASCII.GetBytes(head)
