@@ -204,7 +204,6 @@ Partial Class Frm_WSPRextract
         Me.btn_Update.Location = New System.Drawing.Point(244, 32)
         Me.btn_Update.Size = New System.Drawing.Size(110, 30)
         Me.btn_Update.Text = "UPDATE"
-        Me.btn_Update.Enabled = False
         Me.btn_Update.Name = "btn_Update"
         Me.btn_Update.TabIndex = 3
         Me.btn_Update.UseVisualStyleBackColor = False
@@ -277,7 +276,6 @@ Partial Class Frm_WSPRextract
         'DGV_spots
         '
         Me.DGV_spots.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.DGV_spots.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.DGV_spots.Location = New System.Drawing.Point(12, 70)
         Me.DGV_spots.Size = New System.Drawing.Size(760, 620)
         Me.DGV_spots.Name = "DGV_spots"
@@ -286,7 +284,6 @@ Partial Class Frm_WSPRextract
         'DGV_reporters
         '
         Me.DGV_reporters.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.DGV_reporters.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.DGV_reporters.Location = New System.Drawing.Point(780, 70)
         Me.DGV_reporters.Size = New System.Drawing.Size(560, 620)
         Me.DGV_reporters.Name = "DGV_reporters"

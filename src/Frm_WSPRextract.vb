@@ -34,6 +34,7 @@ Public Class Frm_WSPRextract
     Private Sub btn_Start_Click(sender As Object, e As EventArgs) Handles btn_Start.Click
         btn_Start.Text = "RUNNING"
         btn_Start.BackColor = Color.LightGreen
+        btn_Update.Enabled = True
         Timer_DGV.Enabled = True
         RetrieveData.Show()
     End Sub
@@ -54,7 +55,6 @@ Public Class Frm_WSPRextract
         DGV_reporters.DataSource = Reporter_Table_Main
         DGV_reporters.Refresh()
         TS_ReportersTot.Text = "Number of reporters counted: " & Reporter_Table_Main.Rows.Count & " | "
-        btn_Update.Enabled = True
     End Sub
 
     Private Sub btn_Graph_Click(sender As Object, e As EventArgs) Handles btn_Graph.Click

@@ -11,7 +11,7 @@ Public Class StartTests
                                          Dim app As New WSPR_Extractor.My.MyApplication()
                                          Dim timer As New System.Windows.Forms.Timer With {.Interval = 200, .Enabled = True}
                                          AddHandler timer.Tick, Sub()
-                                                                    Dim main = Application.OpenForms.OfType(Of Frm_WSPRextract)().FirstOrDefault()
+                                                                    Dim main = Application.OpenForms.OfType(Of Frm_WSPRextract)().FirstOrDefault(Function(f) Not f.InvokeRequired)
                                                                     If main IsNot Nothing AndAlso main.Visible Then
                                                                         mainShown = main.lbl_licStatus.Text = "DEMO"
                                                                         timer.Enabled = False
