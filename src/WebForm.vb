@@ -18,6 +18,10 @@ Public Class WebForm
         BuyLicense.Close()
     End Sub
 
+    Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click
+        Close()
+    End Sub
+
     Private Sub Eindelijk()
         BrowserIsLoaded = True
         WebView21.Visible = False

@@ -1,5 +1,7 @@
 ' Stand-in for the WebView2 (Edge) browser control that is not to be had here. The control shows its
-' Source as text and raises NavigationCompleted when the Source is set; scripts are not run.
+' Source as text; as the real control, it navigates once it is created and raises NavigationCompleted
+' afterwards from the message loop (so a Source set by the designer completes after the form's Load).
+' Scripts are not run.
 Imports System.Drawing
 Imports System.Windows.Forms
 
@@ -33,9 +35,18 @@ Namespace Microsoft.Web.WebView2.WinForms
                 sourceUri = value
                 Text = If(value Is Nothing, "", value.ToString())
                 Invalidate()
-                RaiseEvent NavigationCompleted(Me, New Core.CoreWebView2NavigationCompletedEventArgs())
+                If IsHandleCreated Then BeginInvoke(New Action(AddressOf Navigated))
             End Set
         End Property
+
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            If sourceUri IsNot Nothing Then BeginInvoke(New Action(AddressOf Navigated))
+        End Sub
+
+        Private Sub Navigated()
+            RaiseEvent NavigationCompleted(Me, New Core.CoreWebView2NavigationCompletedEventArgs())
+        End Sub
 
         Public Function ExecuteScriptAsync(script As String) As Global.System.Threading.Tasks.Task(Of String)
             Return Global.System.Threading.Tasks.Task.FromResult("null")
