@@ -6,6 +6,9 @@ cd "$(dirname "$0")"
 dotnet build -nologo -v q src/WSPRExtractor.vbproj
 bash stubs/netns.sh up
 export MONO_IOMAP=all
+# The vendor's share that the licence tool writes to, \\fileserver.example\SOURCECODE\WSPR_licenses, is
+# /fileserver.example/SOURCECODE/WSPR_licenses under Mono (MONO_IOMAP turns \ into /).
+mkdir -p /fileserver.example/SOURCECODE/WSPR_licenses
 exe=src/bin/Debug/net48/WSPRExtractor.exe
 if [ -n "${DISPLAY:-}" ]; then
     exec ip netns exec wspr mono "$exe"

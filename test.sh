@@ -11,6 +11,9 @@ runner=$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.consol
 export XDG_CONFIG_HOME=${XDG_CONFIG_HOME:-$HOME/.config}
 export HOME=$(mktemp -d)
 export MONO_IOMAP=all
+# The vendor's share that the licence tool writes to, \\fileserver.example\SOURCECODE\WSPR_licenses, is
+# /fileserver.example/SOURCECODE/WSPR_licenses under Mono (MONO_IOMAP turns \ into /).
+mkdir -p /fileserver.example/SOURCECODE/WSPR_licenses
 set +e
 ip netns exec wspr xvfb-run -a -s "-screen 0 1400x1000x24" mono "$runner" \
     tests/WSPRExtractor.Tests/bin/Debug/net48/WSPRExtractor.Tests.dll -noshadow "$@" 2>&1 | tee "$HOME/xunit.log"
