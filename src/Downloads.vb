@@ -28,9 +28,9 @@ Public Class Downloads
 
     Private Sub Downloads_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        ' "?" means no call sign is set; the year list then stays disabled, so Start can never be
-        ' enabled.
-        If Not MainCall = "?" Then
+        ' "" or "?" means no call sign is set; the year list then stays disabled, so Start can never
+        ' be enabled.
+        If MainCall <> "" And MainCall <> "?" Then
             txt_CallSign.Text = MainCall
             cbo_Year.Enabled = True
         Else
