@@ -4,6 +4,9 @@ Public Class StartTests
 
     <Fact>
     Public Sub ProgramStartsWithSplashAndMainWindow()
+        ' Mono posts every await continuation through one control, made on the first thread that runs a
+        ' message loop; the test UI thread is started first, so it is that thread and not this test's.
+        Run(Function() True)
         Dim mainShown As Boolean = False
         Dim failure As Exception = Nothing
         Dim thread As New Thread(New ThreadStart(Sub()
@@ -11,7 +14,7 @@ Public Class StartTests
                                          Dim app As New WSPR_Extractor.My.MyApplication()
                                          Dim timer As New System.Windows.Forms.Timer With {.Interval = 200, .Enabled = True}
                                          AddHandler timer.Tick, Sub()
-                                                                    Dim main = Application.OpenForms.OfType(Of Frm_WSPRextract)().FirstOrDefault()
+                                                                    Dim main = Application.OpenForms.OfType(Of Frm_WSPRextract)().FirstOrDefault(Function(f) Not f.InvokeRequired)
                                                                     If main IsNot Nothing AndAlso main.Visible Then
                                                                         mainShown = main.lbl_licStatus.Text = "DEMO"
                                                                         timer.Enabled = False
