@@ -4,6 +4,9 @@ Public Class StartTests
 
     <Fact>
     Public Sub ProgramStartsWithSplashAndMainWindow()
+        ' Mono posts every await continuation through one control, made on the first thread that runs a
+        ' message loop; the test UI thread is started first, so it is that thread and not this test's.
+        Run(Function() True)
         Dim mainShown As Boolean = False
         Dim failure As Exception = Nothing
         Dim thread As New Thread(New ThreadStart(Sub()
