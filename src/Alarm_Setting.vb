@@ -543,6 +543,10 @@ Public Class Alarm_Setting
         RTB.Text = ""
     End Sub
 
+    Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
     ''' <summary>
     ''' The timer keeps ticking while this awaits. A tick that arrives before the previous check
     ''' finishes starts a second check alongside it.
