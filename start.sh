@@ -7,6 +7,8 @@ dotnet build -nologo -v q src/WSPRExtractor.vbproj
 bash stubs/netns.sh up
 export MONO_IOMAP=all
 exe=src/bin/Debug/net48/WSPRExtractor.exe
+# A window program has no console input (none on Windows): the voice test's console reads get an empty one.
+exec < /dev/null
 if [ -n "${DISPLAY:-}" ]; then
     exec ip netns exec wspr mono "$exe"
 else
