@@ -10,6 +10,8 @@ export MONO_IOMAP=all
 # /fileserver.example/SOURCECODE/WSPR_licenses under Mono (MONO_IOMAP turns \ into /).
 mkdir -p /fileserver.example/SOURCECODE/WSPR_licenses
 exe=src/bin/Debug/net48/WSPRExtractor.exe
+# A window program has no console input (none on Windows): the voice test's console reads get an empty one.
+exec < /dev/null
 if [ -n "${DISPLAY:-}" ]; then
     exec ip netns exec wspr mono "$exe"
 else
