@@ -50,6 +50,7 @@ Partial Class AllActiveTX
         '
         'DGV_allTX
         '
+        Me.DGV_allTX.AllowUserToAddRows = False
         Me.DGV_allTX.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.DGV_allTX.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DGV_allTX.Location = New System.Drawing.Point(12, 55)

@@ -34,6 +34,8 @@ Public Class AllActiveTX
         Config_Queries.txt_qraComp.Text = qra1
         sysSet.CompCall = call1
         sysSet.CompQRA = qra1
+        CompCall = call1
+        CompQRA = qra1
         SaveINI()
         Config_Queries.btn_Swap.Enabled = True
         RetrieveData.pb_XsecondsRequery.Value = 1
@@ -131,6 +133,8 @@ Public Class AllActiveTX
                 End If
             Next
 
+            ' Mono sizes the columns to their headers only, so they are sized to the values here.
+            DGV_allTX.AutoResizeColumns()
             DGV_allTX.Refresh()
             lbl_CountStations.Text = allActiveTX_Table.Rows.Count & " stations"
             ' Set only after the first fill, so ValueChanged events raised while the designer sets

@@ -84,6 +84,7 @@ Partial Class Compare_Spots
         '
         Me.DGV_TX_Spots.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.DGV_TX_Spots.AllowUserToAddRows = False
         Me.DGV_TX_Spots.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.DisplayedCells
         Me.DGV_TX_Spots.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DGV_TX_Spots.Location = New System.Drawing.Point(25, 24)

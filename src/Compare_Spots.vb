@@ -100,9 +100,9 @@ Public Class Compare_Spots
                     WSPRComp_Table_Main.Rows(main)("Crecord") = comp
                 End If
                 comp = comp + 1
-            Loop While comp < WSPRComp_Table_Comp.Rows.Count - 1
+            Loop While comp < WSPRComp_Table_Comp.Rows.Count
             main = main + 1
-        Loop While main < WSPRComp_Table_Main.Rows.Count - 1
+        Loop While main < WSPRComp_Table_Main.Rows.Count
         Application.DoEvents()
 
         Dim spotTimeStr As String
@@ -203,8 +203,8 @@ Public Class Compare_Spots
                     nSpotsQRANotWhite = nSpotsQRANotWhite + 1
                     nSpotsMainCumW = nSpotsMainCumW + 1
                 End If
-                iMain = iMain + 1
                 If iMain = WSPRComp_Table_Main.Rows.Count - 1 Then Exit Do
+                iMain = iMain + 1
                 dr1 = WSPRComp_Table_Main.Rows(iMain)
                 spotTime1 = dr1("Time")
             Loop While spotTime1 = spotTimeStr
@@ -246,9 +246,14 @@ Public Class Compare_Spots
                 dr2 = WSPRComp_Table_Comp.Rows(iComp)
                 spotTime2 = dr2("Time")
             Loop While spotTime2 = spotTimeStr
-            ' The next slot is taken from the Comp row that ended the loop above, so after the
-            ' first slot the sequence of slots follows the Comp table's order of times.
-            spotTimeStr = dr2("Time")
+            ' The next slot is the later of the Comp row that ended the loop above and the Main
+            ' row that ended the first Main loop (iNext), if that row is not in a slot already
+            ' handled, so a slot that only the Main table has is not passed over.
+            If WSPRComp_Table_Main.Rows(iNext)("Time") < spotTimeStr And WSPRComp_Table_Main.Rows(iNext)("Time") > dr2("Time") Then
+                spotTimeStr = WSPRComp_Table_Main.Rows(iNext)("Time")
+            Else
+                spotTimeStr = dr2("Time")
+            End If
             iComp = iComp - 1
             iCompStart = iComp
             Debug.Print("check" & vbTab & iMain & vbTab & iComp)

@@ -31,6 +31,7 @@ Public Class EarlyTX
         '
 
         reportersStr = (Replace(resultStr, Chr(34), ""))
+        lst_ET.Items.AddRange(reportersStr.Split(New String() {vbLf}, StringSplitOptions.RemoveEmptyEntries))
         '
     End Sub
 End Class

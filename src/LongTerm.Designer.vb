@@ -93,7 +93,6 @@ Partial Class LongTerm
         Me.EarlyWSPRStationsToolStripMenuItem.Name = "EarlyWSPRStationsToolStripMenuItem"
         Me.EarlyWSPRStationsToolStripMenuItem.Size = New System.Drawing.Size(178, 22)
         Me.EarlyWSPRStationsToolStripMenuItem.Text = "Early WSPR Stations"
-        Me.EarlyWSPRStationsToolStripMenuItem.Visible = False
         '
         'DTP_startDate
         '

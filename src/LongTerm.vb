@@ -829,8 +829,9 @@ jump5:
 
         resultStr = Await RQ.runQuery(queryStr)
         ' Double quotes are stripped from both result sets, so reporter names here compare equal
-        ' to the Reporter column in GetCheckedRowsNR.
-        reportersStr = Replace(resultStr, Chr(34), "", 1, -1, CompareMethod.Binary)
+        ' to the Reporter column in GetCheckedRowsNR. String.Replace keeps an empty answer (no
+        ' spots) empty, where VB's Replace gives Nothing and the matching below throws.
+        reportersStr = resultStr.Replace(Chr(34), "")
 
         queryStr = "http://db1.wspr.live/?query="
 
@@ -884,7 +885,7 @@ jump5:
         queryStr = queryStr + " ORDER BY id ASC FORMAT csv;"
 
         resultStr = Await RQ.runQuery(queryStr)
-        spotsStr = Replace(resultStr, Chr(34), "", 1, -1, CompareMethod.Binary)
+        spotsStr = resultStr.Replace(Chr(34), "")
 
         ' build the table from SpotsStr
         pattern = "(.+?)\n"

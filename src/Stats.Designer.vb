@@ -54,6 +54,7 @@ Partial Class Stats
         ' 
         ' DGV
         ' 
+        DGV.AllowUserToAddRows = False
         DGV.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
         DGV.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.AutoSize
         DGV.Location = New Point(12, 68)

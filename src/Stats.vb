@@ -481,6 +481,8 @@ Public Class Stats
                 DGV.CurrentCell = DGV.Rows.Item(0).Cells.Item(4)
         End Select
 
+        ' Mono sizes the columns to their headers only, so they are sized to the values here.
+        DGV.AutoResizeColumns()
         lbl_LastUpdate.Text = "Last update : " & Format(Now, "dd-MMM-yyyy    HH:mm:ss")
         ' Same timestamp format as the status label, so the returned value matches what the user
         ' sees.

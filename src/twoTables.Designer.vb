@@ -33,6 +33,7 @@ Partial Class twoTables
         ' dgv_Main
         ' 
         dgv_Main.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left
+        dgv_Main.AllowUserToAddRows = False
         dgv_Main.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
         dgv_Main.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.AutoSize
         dgv_Main.Location = New Point(20, 12)
@@ -43,6 +44,7 @@ Partial Class twoTables
         ' dgv_Comp
         ' 
         dgv_Comp.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left
+        dgv_Comp.AllowUserToAddRows = False
         dgv_Comp.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
         dgv_Comp.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.AutoSize
         dgv_Comp.Location = New Point(607, 12)

@@ -1,5 +1,4 @@
 Imports System.Net.Http
-Imports ZedGraph
 
 ''' <summary>
 ''' The analysis windows (long term, statistics, compare spots, active transmitters) run from the
@@ -52,12 +51,35 @@ Public Class AnalysisTests
         Dim log = Run(Function() Program.Forms.LTlog.RTB.Text)
         Assert.Contains("Ready creating graph", log)
         Assert.Equal(expected.Length, log.Split({"Processing reporter:"}, StringSplitOptions.None).Length - 1)
+        ' The early stations list, from the window's File menu: every transmitter in the database.
+        Run(Sub() lt.EarlyWSPRStationsToolStripMenuItem.PerformClick())
+        Assert.True(WaitFor(Function() Program.Forms.EarlyTX.lst_ET.Items.Count > 0))
+        Assert.Equal(Db("SELECT tx_sign FROM wspr.rx GROUP BY tx_sign ORDER BY tx_sign"), Run(Function() Program.Forms.EarlyTX.lst_ET.Items.Cast(Of String)().ToArray()))
         Run(Sub()
+                Program.Forms.EarlyTX.Close()
                 lt.Close()
                 LoadINI()
             End Sub)
         Assert.Equal({5, 0, 1}, {sysSet.LT_band, sysSet.LT_selCallSign, sysSet.LT_selSunData})
         Assert.Equal(#12/1/2025#, sysSet.LT_selStartDAte.Date)
+    End Sub
+
+    <Fact>
+    Public Sub LongTermOnABandWithoutSpotsFinishesWithoutCurves()
+        Dim lt As LongTerm = Nothing
+        Run(Sub()
+                Settings(True)
+                lt = Program.Forms.LongTerm
+                lt.Show()
+                lt.cbo_HamBands.SelectedIndex = 3
+                lt.cbo_2Yaxis.SelectedIndex = 0
+                lt.btn_Refresh.PerformClick()
+            End Sub)
+        ' 80 m: the data file holds no spots there.
+        Assert.True(WaitFor(Function() lt.btn_Refresh.Text = "Refresh"))
+        Assert.Equal(0, Run(Function() lt.ZGLT.GraphPane.CurveList.Count + lt.lst_Reporters.Items.Count))
+        Assert.Contains("Retrieved number of spots:0", Run(Function() Program.Forms.LTlog.RTB.Text))
+        Run(Sub() lt.Close())
     End Sub
 
     <Fact>
@@ -90,7 +112,7 @@ Public Class AnalysisTests
             End Sub)
         Assert.True(WaitFor(Function() grid.Rows.Cast(Of DataGridViewRow).Any(Function(r) "Comp".Equals(r.Cells("Main-Comp").Value))))
         Dim columns = {"CallSign", "TX-dBm", "N-Spots", "N-Reporters", "SNR-max", "KMmax", "@Azimuth", "BestDX"}
-        Dim rows = Run(Function() grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join(vbTab, columns.Select(Function(c) r.Cells(c).Value))).ToArray())
+        Dim rows = Run(Function() grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join(vbTab, columns.Select(Function(c) CStr(r.Cells(c).Value).Trim()))).ToArray())
         Dim expected = {"PA1ABC", "PA2XYZ"}.Select(Function(c) Db("SELECT '" & c & "', min(power), count(*), count(DISTINCT rx_sign), max(snr), max(distance), arg_max(azimuth, distance), arg_max(rx_sign, distance) FROM wspr.rx WHERE tx_sign='" & c & "' AND band=7 AND time >= '2025-12-31 00:00:00' AND time <= '2025-12-31 23:59:59'")(0))
         Assert.Equal(expected, rows)
         Run(Sub() Program.Forms.Stats.Close())
@@ -123,8 +145,11 @@ Public Class AnalysisTests
                 Program.Forms.Config_Queries.btn_OtherStations.PerformClick()
             End Sub)
         Assert.True(WaitFor(Function() allActiveTX_Table.Rows.Count > 0))
-        Dim form = Program.Forms.AllActiveTX
-        Dim listed = Run(Function() allActiveTX_Table.Rows.Cast(Of DataRow).Select(Function(r) String.Join(vbTab, r.ItemArray)).ToArray())
+        Dim form = Run(Function() Program.Forms.AllActiveTX)
+        ' Up to 30 dBm instead of 20; the list is fetched anew.
+        Run(Sub() form.ud_PowerHigh.Value = 30)
+        Assert.True(WaitFor(Function() allActiveTX_Table.Rows.Count > 2))
+        Dim listed = Run(Function() form.DGV_allTX.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join(vbTab, r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))).ToArray())
         Dim power = Run(Function() " AND power >= " & form.ud_PowerLow.Value & " AND power <= " & form.ud_PowerHigh.Value)
         Assert.Equal(Db("SELECT tx_sign, upper(tx_loc), power, count(*) FROM wspr.rx WHERE tx_sign <> 'PA1ABC' AND length(tx_loc) = 6 AND band=7" & power & " AND time >= '2025-12-31 00:00:00' AND time <= '2025-12-31 23:59:59' GROUP BY 1, 2, 3 ORDER BY 1, 3"), listed)
         Dim row = Array.FindIndex(listed, Function(l) l.StartsWith("G3TXB" & vbTab))
@@ -132,7 +157,7 @@ Public Class AnalysisTests
                 form.DGV_allTX.CurrentCell = form.DGV_allTX.Rows(row).Cells(0)
                 GetType(AllActiveTX).GetMethod("DGV_allTX_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {form.DGV_allTX, New DataGridViewCellEventArgs(0, row)})
             End Sub)
-        Assert.Equal({"G3TXB", "G3TXB", "IO83QM"}, Run(Function() {Trim(sysSet.CompCall), Program.Forms.Config_Queries.txt_CompareCallSign.Text, Trim(sysSet.CompQRA)}))
+        Assert.Equal({"G3TXB", "G3TXB", "G3TXB", "IO83QM", "IO83QM"}, Run(Function() {Trim(sysSet.CompCall), CompCall, Program.Forms.Config_Queries.txt_CompareCallSign.Text, Trim(sysSet.CompQRA), CompQRA}))
         Assert.False(Run(Function() form.Visible))
         Run(Sub() Program.Forms.Config_Queries.Close())
     End Sub
