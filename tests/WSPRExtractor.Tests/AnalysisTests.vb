@@ -1,4 +1,3 @@
-Imports System.Net.Http
 
 ''' <summary>
 ''' The analysis windows (long term, statistics, compare spots, active transmitters) run from the
@@ -8,7 +7,7 @@ Public Class AnalysisTests
 
     ''' <summary>The lines of a tab-separated answer of the wspr.live stand-in.</summary>
     Private Shared Function Db(sql As String) As String()
-        Using client As New HttpClient()
+        Using client As New Net.Http.HttpClient()
             Dim text = client.GetStringAsync("http://db1.wspr.live/?query=" & Uri.EscapeDataString(sql)).Result
             Return text.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
         End Using
