@@ -185,7 +185,7 @@ Module Module_Globals
     ''' </summary>
     Public Sub LoadINI()
         ' The files that ship with the program (update notes, world map) are copied there once.
-        Dim shipped As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WSPR")
+        Dim shipped As String = Path.Combine(Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location), "WSPR")
         For Each fileName In Directory.GetFiles(shipped, "*", SearchOption.AllDirectories)
             Dim target As String = baseFolder & fileName.Substring(shipped.Length)
             Directory.CreateDirectory(Path.GetDirectoryName(target))

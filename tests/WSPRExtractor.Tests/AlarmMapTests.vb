@@ -45,6 +45,7 @@ Public Class AlarmMapTests
         Dim form As Alarm_Setting = Nothing
         Dim setup = Sub()
             LoadINI()
+            sysSet.BandIndex = 5
             Reporter_Table_Main.Clear()
             For Each r In Query("SELECT rx_loc, rx_sign, max(snr) " & ByPA1ABC & "7 GROUP BY rx_loc, rx_sign ORDER BY rx_sign")
                 Reporter_Table_Main.Rows.Add(True, True, UCase(r(0)), 1, r(1), 0, "000", 0, 0, CInt(r(2)), 0, 0)
