@@ -131,6 +131,47 @@ Public Class Class_Create_WSPR_queries
         Return Query_Str
     End Function
 
+    ''' <summary>
+    ''' wspr.live's band codes in the order of bandIndex 0 to 16 (LF gives -1, MF 0, 160 m 1, and so
+    ''' on), as the Select Case blocks of the builders above map them.
+    ''' </summary>
+    Private ReadOnly bandCodes() As Integer = {-1, 0, 1, 3, 5, 7, 10, 14, 18, 21, 24, 28, 50, 70, 144, 432, 1296}
+
+    ''' <summary>
+    ''' Builds the azimuth query for one transmitting sign, with one CSV row per azimuth: azimuth,
+    ''' the farthest distance, the spot count, the average SNR rounded to one decimal, the minimum
+    ''' and the maximum SNR. Call, window, distance, SNR and band are filtered as for the spots
+    ''' (createSpotsQuery and addAllConditionals_NEW). The values go as ClickHouse query parameters.
+    ''' </summary>
+    Public Function createAzimuthQuery(ByVal CallStr As String, ByVal Dstart As String, ByVal Tstart As String, ByVal Dend As String, ByVal Tend As String, ByVal SNRmax As String, ByVal SNRmin As String, ByVal bandIndex As Integer, ByVal minDist As Integer) As String
+        Dim Query_Str As String = "SELECT azimuth,MAX(distance),COUNT(tx_sign),round(AVG(snr),1),MIN(snr),MAX(snr) FROM wspr.rx "
+        Dim Param_Str As String = "&param_call=" & Uri.EscapeDataString(CallStr) & "&param_tstart=" & Uri.EscapeDataString(Dstart & " " & Tstart) & "&param_tend=" & Uri.EscapeDataString(Dend & " " & Tend) & "&param_mindist=" & minDist
+        Query_Str += "WHERE (tx_sign={call:String}) AND (time >= {tstart:DateTime}) AND (time <= {tend:DateTime}) AND (distance >= {mindist:Int32})"
+        If SNRmax <> "n.a." And SNRmin <> "n.a." Then
+            Query_Str += " AND (snr>={snrmin:Int32}) AND (snr<={snrmax:Int32})"
+            Param_Str += "&param_snrmin=" & Uri.EscapeDataString(SNRmin) & "&param_snrmax=" & Uri.EscapeDataString(SNRmax)
+        End If
+        ' Any other index adds no band condition, as in the other builders.
+        If bandIndex >= 0 And bandIndex <= UBound(bandCodes) Then
+            Query_Str += " AND (band={band:Int16})"
+            Param_Str += "&param_band=" & bandCodes(bandIndex)
+        End If
+        Query_Str += " GROUP BY azimuth ORDER BY azimuth ASC FORMAT csv;"
+        Return "http://db1.wspr.live/?query=" & Uri.EscapeDataString(Query_Str) & Param_Str
+    End Function
+
+    ''' <summary>
+    ''' Builds the band activity query: name, latitude and longitude of every receiver (Direction
+    ''' "RX") or transmitter ("TX") heard on one band between DTstart and DTend ("yyyy-MM-dd
+    ''' HH:mm:ss"), one CSV row each. The values go as ClickHouse query parameters.
+    ''' </summary>
+    Public Function createActivityQuery(ByVal Direction As String, ByVal bandIndex As Integer, ByVal DTstart As String, ByVal DTend As String) As String
+        Dim Side As String = If(Direction = "RX", "rx", "tx")
+        Dim Query_Str As String = "SELECT DISTINCT " & Side & "_sign," & Side & "_lat," & Side & "_lon FROM wspr.rx "
+        Query_Str += "WHERE (band={band:Int16}) AND (time >= {tstart:DateTime}) AND (time <= {tend:DateTime}) ORDER BY " & Side & "_sign ASC FORMAT csv;"
+        Return "http://db1.wspr.live/?query=" & Uri.EscapeDataString(Query_Str) & "&param_band=" & bandCodes(bandIndex) & "&param_tstart=" & Uri.EscapeDataString(DTstart) & "&param_tend=" & Uri.EscapeDataString(DTend)
+    End Function
+
 
     ''' <summary>
     ''' Cnt is expected to equal the number of checked bands. The opening "((" and the closing ")"
