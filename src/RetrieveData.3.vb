@@ -58,11 +58,94 @@ Partial Public Class RetrieveData
         Tbl_Activity_23cm_TX.Clear()
     End Sub
 
+    ''' <summary>
+    ''' Shows the queried band and window, sets the refresh countdown and runs the first retrieval.
+    ''' </summary>
+    Private Sub RetrieveData_Load(sender As Object, e As EventArgs) Handles Me.Load
+        txt_hamBand.Text = Trim(convertQRGtoBAND(sysSet.BandIndex))
+        txt_Startdate.Text = Format(sysSet.startDate, "yyyy-MM-dd")
+        txt_EndDate.Text = Format(sysSet.endDate, "yyyy-MM-dd")
+        txt_Starttime.Text = Trim(sysSet.startTimeStr)
+        txt_Endtime.Text = Trim(sysSet.endTimeStr)
+        pb_XsecondsRequery.Maximum = 60 * ud_refreshRate.Value
+        pb_XsecondsRequery.Value = 60 * ud_refreshRate.Value
+        btn_AutoMinimizeOn.Visible = Not sysSet.WsprDataRetrieveMinimizeAuto
+        cts = New CancellationTokenSource
+        ' PerformClick does nothing before the window is visible, so the handler is called directly.
+        btn_Run_Click(btn_Run, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Builds every query string from sysSet before each run, so a compare call picked in
+    ''' AllActiveTX (which then sets the countdown to 1) is queried without reopening the window.
+    ''' </summary>
+    Private Sub createQueryStrings()
+        Dim Dstart As String = Format(sysSet.startDate, "yyyy-MM-dd")
+        Dim Dend As String = Format(sysSet.endDate, "yyyy-MM-dd")
+        Dim Tstart As String = Trim(sysSet.startTimeStr)
+        Dim Tend As String = Trim(sysSet.endTimeStr)
+        Dim MainC As String = Trim(sysSet.MainCall)
+        Dim CompC As String = Trim(sysSet.CompCall)
+        Dim SNRmax As String = Trim(sysSet.SNRmax)
+        Dim SNRmin As String = Trim(sysSet.SNRmin)
+        Dim B As Integer = sysSet.BandIndex
+        Dim minKm As Integer = sysSet.minKMtoRep
+
+        wsprSpotsQStrMain = WQ.createSpotsQuery(MainC, Dstart, Tstart, Dend, Tend, minKm) & WQ.addAllConditionals_NEW(SNRmax, SNRmin, B)
+        wsprSpotsQStrComp = WQ.createSpotsQuery(CompC, Dstart, Tstart, Dend, Tend, minKm) & WQ.addAllConditionals_NEW(SNRmax, SNRmin, B)
+        wsprRepQStrMain = WQ.createReportersQuery(MainC, Dstart, Tstart, Dend, Tend, minKm) & WQ.addRepConditionals_NEW(SNRmax, SNRmin, B)
+        wsprRepQStrComp = WQ.createReportersQuery(CompC, Dstart, Tstart, Dend, Tend, minKm) & WQ.addRepConditionals_NEW(SNRmax, SNRmin, B)
+        wsprRepQStrMainSrtCnt = WQ.createReportersQuery(MainC, Dstart, Tstart, Dend, Tend, minKm) & WQ.addRepConditionalsSptCnt_NEW(SNRmax, SNRmin, B)
+        wsprTXSPOTSMainCall = WQ.createCompareSpotsQuery_NEW(MainC, Dstart, Tstart, Dend, Tend, SNRmax, SNRmin, B, minKm)
+        wsprTXSPOTSCompCall = WQ.createCompareSpotsQuery_NEW(CompC, Dstart, Tstart, Dend, Tend, SNRmax, SNRmin, B, minKm)
+        MainAzimSqlStr = WQ.createAzimuthQuery(MainC, Dstart, Tstart, Dend, Tend, SNRmax, SNRmin, B, minKm)
+        CompAzimSqlStr = WQ.createAzimuthQuery(CompC, Dstart, Tstart, Dend, Tend, SNRmax, SNRmin, B, minKm)
+
+        ' The band activity covers the same window on every band; WSPR_Activity shows it.
+        periodStartStr = Dstart & " " & Tstart
+        periodEndStr = Dend & " " & Tend
+        Q_LF_RX = WQ.createActivityQuery("RX", 0, periodStartStr, periodEndStr)
+        Q_LF_TX = WQ.createActivityQuery("TX", 0, periodStartStr, periodEndStr)
+        Q_MF_RX = WQ.createActivityQuery("RX", 1, periodStartStr, periodEndStr)
+        Q_MF_TX = WQ.createActivityQuery("TX", 1, periodStartStr, periodEndStr)
+        Q_160m_RX = WQ.createActivityQuery("RX", 2, periodStartStr, periodEndStr)
+        Q_160m_TX = WQ.createActivityQuery("TX", 2, periodStartStr, periodEndStr)
+        Q_80m_RX = WQ.createActivityQuery("RX", 3, periodStartStr, periodEndStr)
+        Q_80m_TX = WQ.createActivityQuery("TX", 3, periodStartStr, periodEndStr)
+        Q_60m_RX = WQ.createActivityQuery("RX", 4, periodStartStr, periodEndStr)
+        Q_60m_TX = WQ.createActivityQuery("TX", 4, periodStartStr, periodEndStr)
+        Q_40m_RX = WQ.createActivityQuery("RX", 5, periodStartStr, periodEndStr)
+        Q_40m_TX = WQ.createActivityQuery("TX", 5, periodStartStr, periodEndStr)
+        Q_30m_RX = WQ.createActivityQuery("RX", 6, periodStartStr, periodEndStr)
+        Q_30m_TX = WQ.createActivityQuery("TX", 6, periodStartStr, periodEndStr)
+        Q_20m_RX = WQ.createActivityQuery("RX", 7, periodStartStr, periodEndStr)
+        Q_20m_TX = WQ.createActivityQuery("TX", 7, periodStartStr, periodEndStr)
+        Q_17m_RX = WQ.createActivityQuery("RX", 8, periodStartStr, periodEndStr)
+        Q_17m_TX = WQ.createActivityQuery("TX", 8, periodStartStr, periodEndStr)
+        Q_15m_RX = WQ.createActivityQuery("RX", 9, periodStartStr, periodEndStr)
+        Q_15m_TX = WQ.createActivityQuery("TX", 9, periodStartStr, periodEndStr)
+        Q_12m_RX = WQ.createActivityQuery("RX", 10, periodStartStr, periodEndStr)
+        Q_12m_TX = WQ.createActivityQuery("TX", 10, periodStartStr, periodEndStr)
+        Q_10m_RX = WQ.createActivityQuery("RX", 11, periodStartStr, periodEndStr)
+        Q_10m_TX = WQ.createActivityQuery("TX", 11, periodStartStr, periodEndStr)
+        Q_6m_RX = WQ.createActivityQuery("RX", 12, periodStartStr, periodEndStr)
+        Q_6m_TX = WQ.createActivityQuery("TX", 12, periodStartStr, periodEndStr)
+        Q_4m_RX = WQ.createActivityQuery("RX", 13, periodStartStr, periodEndStr)
+        Q_4m_TX = WQ.createActivityQuery("TX", 13, periodStartStr, periodEndStr)
+        Q_2m_RX = WQ.createActivityQuery("RX", 14, periodStartStr, periodEndStr)
+        Q_2m_TX = WQ.createActivityQuery("TX", 14, periodStartStr, periodEndStr)
+        Q_70cm_RX = WQ.createActivityQuery("RX", 15, periodStartStr, periodEndStr)
+        Q_70cm_TX = WQ.createActivityQuery("TX", 15, periodStartStr, periodEndStr)
+        Q_23cm_RX = WQ.createActivityQuery("RX", 16, periodStartStr, periodEndStr)
+        Q_23cm_TX = WQ.createActivityQuery("TX", 16, periodStartStr, periodEndStr)
+    End Sub
+
     Private Sub btn_Run_Click(sender As Object, e As EventArgs) Handles btn_Run.Click
         ' Each call overwrites QueryTask and nothing awaits it. Completion is detected only
         ' through the module-level ready flags that Timer_checkAllTablesReady polls.
         Dim QueryTask As Task
         Debug.Print("btn_RUN procedure is started:" & vbTab & Now)
+        createQueryStrings()
 
         'before a new query we clear the table first. That has to be done BEFORE the query is running
         '-------------------------------------------------------------------------------------------
@@ -100,12 +183,12 @@ Partial Public Class RetrieveData
             QueryTask = getAsyncDAta("4", "^[A-Z]{2}\d{2}[a-z]{0,2}.*$", wsprRepQStrComp)
         End If
 
-        If Reporter_Table_Main.Rows.Count = 0 Then
+        If azimuth_Table_Main.Rows.Count = 0 Then
             pb_MainAzimData.BackColor = Color.Red
             Application.DoEvents()
             QueryTask = getAsyncDAta("5", "^\s*(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?)\s*$", MainAzimSqlStr)
         End If
-        If sysSet.doCompare = True And Reporter_Table_Comp.Rows.Count = 0 Then
+        If sysSet.doCompare = True And azimuth_Table_Comp.Rows.Count = 0 Then
             pb_CompAzimData.BackColor = Color.Red
             Application.DoEvents()
             QueryTask = getAsyncDAta("6", "^\s*(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?)\s*$", CompAzimSqlStr)
@@ -310,6 +393,9 @@ Partial Public Class RetrieveData
                 Frm_WSPRextract.btn_Update.PerformClick()
                 Frm_WSPRextract.Timer_DGV.Enabled = False
             End If
+
+            ' Historical data does not change any more: the window closes itself (Timer_Close).
+            If Historical Then Timer_Close.Enabled = True
 
         Else
             Debug.Print("Tables not yet loaded")
