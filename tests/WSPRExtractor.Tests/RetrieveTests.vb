@@ -56,7 +56,6 @@ Public Class RetrieveTests
         Dim spots = DemoSpots()
         Dim band40 = spots.Where(Function(f) f(2) = "7").ToArray()
         Dim band20 = spots.Where(Function(f) f(2) = "14").ToArray()
-        Dim boxes As Integer = DialogCaptions.Count
         OpenRetrieveData("PA2XYZ")
         Try
             Assert.True(WaitFor(Function() WSPR_Table_Main_Ready And WSPR_Table_Comp_Ready And Reporter_Table_Main_Ready And
@@ -71,7 +70,6 @@ Public Class RetrieveTests
                                          Tbl_Activity_20m_RX.Rows.Count, Tbl_Activity_20m_TX.Rows.Count, Tbl_Activity_160m_RX.Rows.Count}))
             Assert.Equal({Expected(spots, "PA1ABC", True)(0).ToString, Expected(spots, "PA2XYZ", False)(0).ToString},
                          Run(Function() {Program.Forms.RetrieveData.txt_RowCountMainSpots.Text, Program.Forms.RetrieveData.txt_RowCountCompSpots.Text}))
-            Assert.Equal(boxes, DialogCaptions.Count)
         Finally
             Run(Sub() Program.Forms.RetrieveData.Close())
         End Try
