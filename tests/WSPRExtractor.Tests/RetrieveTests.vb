@@ -5,7 +5,7 @@ Public Class RetrieveTests
     ''' id,time,band,rx_sign,rx_lat,rx_lon,rx_loc,tx_sign,tx_lat,tx_lon,tx_loc,distance,azimuth,...
     ''' </summary>
     Private Function DemoSpots() As String()()
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Dim dir As New DirectoryInfo(Path.GetDirectoryName(GetType(RetrieveTests).Assembly.Location))
         Do Until File.Exists(Path.Combine(dir.FullName, "stubs", "data", "wspr_rx.csv"))
             dir = dir.Parent
         Loop
