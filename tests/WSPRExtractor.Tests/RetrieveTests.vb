@@ -19,7 +19,7 @@ Public Class RetrieveTests
     End Function
 
     ''' <summary>
-    ''' What the window's tables hold for a call (main or compare) and the 40 m activity.
+    ''' The row counts of the main call's tables (spots, reporters, azimuth, slots, sorted reporters) or the compare call's.
     ''' </summary>
     Private Function Held(main As Boolean) As Integer()
         If main Then
@@ -39,14 +39,14 @@ Public Class RetrieveTests
     ''' <summary>
     ''' Opens the data updater for PA1ABC on 40 m in the demo window, compared with compCall.
     ''' </summary>
-    Private Sub OpenRetrieveData(compCall As String)
+    Private Sub OpenRetrieveData(compCall As String, Optional historicalData As Boolean = False)
         Run(Sub()
                 LoadINI()
                 sysSet.MainCall = "PA1ABC" : sysSet.CompCall = compCall : sysSet.doCompare = True
                 sysSet.BandIndex = 5 : sysSet.minKMtoRep = 0 : sysSet.SNRmax = "n.a." : sysSet.SNRmin = "n.a."
                 sysSet.startDate = #12/31/2025# : sysSet.endDate = #12/31/2025#
                 sysSet.startTimeStr = "07:00:00" : sysSet.endTimeStr = "19:00:00"
-                Historical = False
+                Historical = historicalData
                 Program.Forms.RetrieveData.Show()
             End Sub)
     End Sub
@@ -102,7 +102,18 @@ Public Class RetrieveTests
     End Sub
 
     ''' <summary>
-    ''' Issue 3: the spots-per-slot query as Config's builder makes it, sent by runQuery.
+    ''' Historical data is complete once loaded: the window says so and closes itself.
+    ''' </summary>
+    <Fact>
+    Public Sub HistoricalDataClosesTheWindowOnceAllTablesAreReady()
+        OpenRetrieveData("PA2XYZ", True)
+        Assert.True(WaitFor(Function() Not Program.Forms.RetrieveData.Visible))
+        Assert.Contains("Historical data view", DialogCaptions)
+        Assert.True(WSPR_Table_Comp_Ready And RepTbl_SortSptCnt_Ready)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 3: the spots-per-slot query as Class_Create_WSPR_queries builds it, sent by runQuery.
     ''' </summary>
     <Fact>
     Public Async Function SpotsPerSlotQueryAnswersSlotsWithCountsAndRunningTotals() As Task
