@@ -158,6 +158,10 @@ Public Class AnalysisTests
             End Sub)
         Assert.Equal({"G3TXB", "G3TXB", "G3TXB", "IO83QM", "IO83QM"}, Run(Function() {Trim(sysSet.CompCall), CompCall, Program.Forms.Config_Queries.txt_CompareCallSign.Text, Trim(sysSet.CompQRA), CompQRA}))
         Assert.False(Run(Function() form.Visible))
-        Run(Sub() Program.Forms.Config_Queries.Close())
+        ' The pick also asks RetrieveData (made here, not shown) for a new retrieval soon.
+        Run(Sub()
+                Program.Forms.Config_Queries.Close()
+                Program.Forms.RetrieveData = Nothing
+            End Sub)
     End Sub
 End Class
