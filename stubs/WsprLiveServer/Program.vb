@@ -227,25 +227,9 @@ Module Program
             If pair = "" Then Continue For
             Dim eq = pair.IndexOf("="c)
             Dim k = If(eq < 0, pair, pair.Substring(0, eq)), v = If(eq < 0, "", pair.Substring(eq + 1))
-            d(UrlDecode(k)) = UrlDecode(v)
+            d(WebUtility.UrlDecode(k)) = WebUtility.UrlDecode(v)
         Next
         Return d
-    End Function
-
-    Private Function UrlDecode(s As String) As String
-        Dim bytes As New List(Of Byte)
-        Dim i = 0
-        While i < s.Length
-            Dim hex As Integer
-            If s(i) = "%"c AndAlso i + 2 < s.Length AndAlso Integer.TryParse(s.Substring(i + 1, 2), NumberStyles.AllowHexSpecifier, Inv, hex) Then
-                bytes.Add(CByte(hex)) : i += 3
-            ElseIf s(i) = "+"c Then
-                bytes.Add(32) : i += 1
-            Else
-                bytes.AddRange(Encoding.UTF8.GetBytes(s(i).ToString())) : i += 1
-            End If
-        End While
-        Return Encoding.UTF8.GetString(bytes.ToArray())
     End Function
 
     ' Runs one ClickHouse query; gives (HTTP status, content type, body).
