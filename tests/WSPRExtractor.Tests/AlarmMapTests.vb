@@ -1,5 +1,4 @@
 Imports System.Globalization
-Imports System.Net.Http
 
 ''' <summary>
 ''' Alarms, band activity maps, azimuthal map, band scan and voice test, each through its window.
@@ -10,10 +9,7 @@ Public Class AlarmMapTests
 
     ''' <summary>The rows of a query to the wspr.live stand-in, split at their tabs.</summary>
     Private Shared Function Query(sql As String) As String()()
-        Using client As New HttpClient()
-            Dim text = client.GetStringAsync("http://db1.wspr.live/?query=" & Uri.EscapeDataString(sql)).Result
-            Return text.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) l.Split(vbTab(0))).ToArray()
-        End Using
+        Return Db(sql).Select(Function(l) l.Split(vbTab(0))).ToArray()
     End Function
 
     ''' <summary>The mails the stand-in wrote (one file each) for this address.</summary>

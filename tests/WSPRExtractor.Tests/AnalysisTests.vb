@@ -5,14 +5,6 @@
 ''' </summary>
 Public Class AnalysisTests
 
-    ''' <summary>The lines of a tab-separated answer of the wspr.live stand-in.</summary>
-    Private Shared Function Db(sql As String) As String()
-        Using client As New Net.Http.HttpClient()
-            Dim text = client.GetStringAsync("http://db1.wspr.live/?query=" & Uri.EscapeDataString(sql)).Result
-            Return text.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
-        End Using
-    End Function
-
     ''' <summary>Opens the main window (which reads the settings file) and sets the query settings.</summary>
     Private Shared Sub Settings(doCompare As Boolean)
         LoadINI()

@@ -49,6 +49,14 @@ Public Module Ui
             End Function)
     End Sub
 
+    ''' <summary>The lines of a tab-separated answer of the wspr.live stand-in.</summary>
+    Public Function Db(sql As String) As String()
+        Using client As New Net.Http.HttpClient()
+            Dim text = client.GetStringAsync("http://db1.wspr.live/?query=" & Uri.EscapeDataString(sql)).Result
+            Return text.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        End Using
+    End Function
+
     ''' <summary>
     ''' Lets the UI thread run until the condition holds, or the seconds have passed.
     ''' </summary>
