@@ -50,8 +50,8 @@ Public Class Frm_WSPRextract
             txt_recordsLoadedCOMP.Text = WSPR_Table_Comp.Rows.Count.ToString
         End If
         DGV_spots.DataSource = spots
-        DGV_spots.Refresh()
         AddColors()
+        DGV_spots.Refresh()
         DGV_reporters.DataSource = Reporter_Table_Main
         DGV_reporters.Refresh()
         TS_ReportersTot.Text = "Number of reporters counted: " & Reporter_Table_Main.Rows.Count & " | "

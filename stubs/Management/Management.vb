@@ -1,6 +1,6 @@
 ' Stand-in for System.Management's WMI query of Win32_BaseBoard, which Mono's own System.Management
-' does not carry out. The board's SerialNumber is read from /sys/class/dmi/id/board_serial, empty
-' where it can't be read.
+' does not carry out. The board's SerialNumber is read from /sys/class/dmi/id/board_serial; where
+' that can't be read, it is this machine's identity from /etc/machine-id; empty where neither can.
 Namespace System.Management
 
     Public Class ManagementObject
@@ -27,10 +27,13 @@ Namespace System.Management
         Public Function [Get]() As ManagementObjectCollection
             If Not queryString.ToUpperInvariant().Contains("WIN32_BASEBOARD") Then Throw New NotSupportedException(queryString)
             Dim serial As String = ""
-            Try
-                serial = IO.File.ReadAllText("/sys/class/dmi/id/board_serial").Trim()
-            Catch ex As Exception
-            End Try
+            For Each idFile As String In {"/sys/class/dmi/id/board_serial", "/etc/machine-id"}
+                Try
+                    serial = IO.File.ReadAllText(idFile).Trim()
+                Catch ex As Exception
+                End Try
+                If serial <> "" Then Exit For
+            Next
             Return New ManagementObjectCollection From {New ManagementObject(serial)}
         End Function
     End Class

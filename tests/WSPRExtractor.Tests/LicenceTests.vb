@@ -9,8 +9,10 @@ Public Class LicenceTests
 
     <Fact>
     Public Sub RequestTextHoldsThisMachinesCode()
-        Dim serialFile As String = "/sys/class/dmi/id/board_serial"
-        Dim serial As String = If(File.Exists(serialFile), File.ReadAllText(serialFile).Trim(), "")
+        Dim serial As String = ""
+        For Each idFile As String In {"/sys/class/dmi/id/board_serial", "/etc/machine-id"}
+            If serial = "" AndAlso File.Exists(idFile) Then serial = File.ReadAllText(idFile).Trim()
+        Next
         Run(Sub()
                 LoadINI()
                 Program.Forms.Frm_WSPRextract.Show()
