@@ -112,6 +112,9 @@ Public Class Compare_Spots
         Dim iNext As Integer
         Dim iMainStart As Integer
         Dim iCompStart As Integer
+        ' The first row of each table not yet shown, -1 once all are.
+        Dim mainNext As Integer = 0
+        Dim compNext As Integer = 0
         Dim nSpotsQRAWhite As Integer = 0
         Dim nSpotsQRANotWhite As Integer = 0
         Dim nSpotsQRAWhiteComp As Integer = 0
@@ -125,8 +128,9 @@ Public Class Compare_Spots
         iMainStart = 0
         iCompStart = 0
         dr1 = WSPRComp_Table_Main.Rows(iMain)
-        ' The first slot is taken from the first Main row.
+        ' The first slot is the later of the first Main row and the first Comp row.
         spotTimeStr = dr1("Time")
+        If WSPRComp_Table_Comp.Rows(0)("Time") > spotTimeStr Then spotTimeStr = WSPRComp_Table_Comp.Rows(0)("Time")
         Debug.Print(WSPRComp_Table_Main.Rows.Count & vbTab & WSPRComp_Table_Comp.Rows.Count)
         Do
             iMain = iMainStart
@@ -208,10 +212,13 @@ Public Class Compare_Spots
                 dr1 = WSPRComp_Table_Main.Rows(iMain)
                 spotTime1 = dr1("Time")
             Loop While spotTime1 = spotTimeStr
-            ' This steps back to the last row of the slot just handled. The next pass starts here,
-            ' and the time test in each loop skips this row because its time no longer matches.
-            iMain = iMain - 1
-            iMainStart = iMain
+            ' Where Main has rows in this slot, its next row not yet shown is the row that ended
+            ' the loop above, or none when the loop ran out within this slot. The next pass starts
+            ' there.
+            If WSPRComp_Table_Main.Rows(iMainStart)("Time") = spotTimeStr Then
+                If spotTime1 = spotTimeStr Then mainNext = -1 Else mainNext = iMain
+            End If
+            If mainNext = -1 Then iMainStart = WSPRComp_Table_Main.Rows.Count - 1 Else iMainStart = mainNext
 
             iComp = iCompStart
             dr2 = WSPRComp_Table_Comp.Rows(iComp)
@@ -246,16 +253,19 @@ Public Class Compare_Spots
                 dr2 = WSPRComp_Table_Comp.Rows(iComp)
                 spotTime2 = dr2("Time")
             Loop While spotTime2 = spotTimeStr
-            ' The next slot is the later of the Comp row that ended the loop above and the Main
-            ' row that ended the first Main loop (iNext), if that row is not in a slot already
-            ' handled, so a slot that only the Main table has is not passed over.
-            If WSPRComp_Table_Main.Rows(iNext)("Time") < spotTimeStr And WSPRComp_Table_Main.Rows(iNext)("Time") > dr2("Time") Then
-                spotTimeStr = WSPRComp_Table_Main.Rows(iNext)("Time")
-            Else
-                spotTimeStr = dr2("Time")
+            If WSPRComp_Table_Comp.Rows(iCompStart)("Time") = spotTimeStr Then
+                If spotTime2 = spotTimeStr Then compNext = -1 Else compNext = iComp
             End If
-            iComp = iComp - 1
-            iCompStart = iComp
+            If compNext = -1 Then iCompStart = WSPRComp_Table_Comp.Rows.Count - 1 Else iCompStart = compNext
+            ' The next slot is the later of the next Main and Comp rows not yet shown, so a slot
+            ' that only one table has is not passed over.
+            If compNext = -1 Then
+                If mainNext <> -1 Then spotTimeStr = WSPRComp_Table_Main.Rows(mainNext)("Time")
+            ElseIf mainNext <> -1 AndAlso WSPRComp_Table_Main.Rows(mainNext)("Time") > WSPRComp_Table_Comp.Rows(compNext)("Time") Then
+                spotTimeStr = WSPRComp_Table_Main.Rows(mainNext)("Time")
+            Else
+                spotTimeStr = WSPRComp_Table_Comp.Rows(compNext)("Time")
+            End If
             Debug.Print("check" & vbTab & iMain & vbTab & iComp)
 
 
@@ -291,7 +301,7 @@ Public Class Compare_Spots
             nSpotsQRANotWhite = 0
             nSpotsQRAWhiteComp = 0
 
-        Loop Until iComp = WSPRComp_Table_Comp.Rows.Count - 2
+        Loop Until mainNext = -1 And compNext = -1
         DGV_TX_Spots.Refresh()
         'add empty row and summary
         dr = ShortTermCompare.NewRow
@@ -474,8 +484,8 @@ Public Class Compare_Spots
 
     ''' <summary>
     ''' Being Async Sub, this returns to its caller at the first Await. Rows are added to
-    ''' WSPRComp_Table_Main only when the response arrives, and exceptions cannot be caught by the
-    ''' caller.
+    ''' WSPRComp_Table_Main only when the response arrives; a failed request is shown in a message
+    ''' box.
     ''' </summary>
     Public Async Sub getCompareSpotsMain(ByVal queryStr As String)
 
@@ -484,21 +494,25 @@ Public Class Compare_Spots
         Dim responseString As String
         Application.DoEvents()
 
-        Using client = New HttpClient
-            Using response As HttpResponseMessage = Await client.GetAsync(queryStr)
-                Using content As HttpContent = response.Content
-                    ' The second await
-                    responseString = Await content.ReadAsStringAsync()
-                    ' All double quotes are stripped before parsing, so quoted fields split on
-                    ' commas like plain ones.
-                    responseString = Regex.Replace(responseString, """", "")
-                    ' Responses of five characters or fewer add no rows.
-                    If responseString IsNot Nothing And responseString.Length > 5 Then
-                        csvToRowsMain(responseString)
-                    End If
+        Try
+            Using client = New HttpClient
+                Using response As HttpResponseMessage = Await client.GetAsync(queryStr)
+                    Using content As HttpContent = response.Content
+                        ' The second await
+                        responseString = Await content.ReadAsStringAsync()
+                        ' All double quotes are stripped before parsing, so quoted fields split on
+                        ' commas like plain ones.
+                        responseString = Regex.Replace(responseString, """", "")
+                        ' Responses of five characters or fewer add no rows.
+                        If responseString IsNot Nothing And responseString.Length > 5 Then
+                            csvToRowsMain(responseString)
+                        End If
+                    End Using
                 End Using
             End Using
-        End Using
+        Catch ex As Exception
+            MsgBox("The spots could not be retrieved: " & ex.Message)
+        End Try
 
     End Sub
     ''' <summary>
@@ -511,18 +525,22 @@ Public Class Compare_Spots
         Dim responseString As String
         Application.DoEvents()
 
-        Using client = New HttpClient
-            Using response As HttpResponseMessage = Await client.GetAsync(queryStr)
-                Using content As HttpContent = response.Content
-                    ' The second await
-                    responseString = Await content.ReadAsStringAsync()
-                    responseString = Regex.Replace(responseString, """", "")
-                    If responseString IsNot Nothing And responseString.Length > 5 Then
-                        csvToRowsComp(responseString)
-                    End If
+        Try
+            Using client = New HttpClient
+                Using response As HttpResponseMessage = Await client.GetAsync(queryStr)
+                    Using content As HttpContent = response.Content
+                        ' The second await
+                        responseString = Await content.ReadAsStringAsync()
+                        responseString = Regex.Replace(responseString, """", "")
+                        If responseString IsNot Nothing And responseString.Length > 5 Then
+                            csvToRowsComp(responseString)
+                        End If
+                    End Using
                 End Using
             End Using
-        End Using
+        Catch ex As Exception
+            MsgBox("The spots could not be retrieved: " & ex.Message)
+        End Try
 
     End Sub
 End Class

@@ -24,6 +24,8 @@ Public Class LongTerm
     End Class
 
     Private SunSpotDataList As New List(Of SunspotRecord)
+    ' The space weather fetch of the last refresh; getData awaits it before drawing the overlay.
+    Private spaceWeather As Task = Task.CompletedTask
     Dim dr As DataRow
     Dim LI, LIssn, LIkp, LIap As LineItem
     Dim PP, PPssn, PPkp, PPap As New PointPairList
@@ -166,7 +168,7 @@ Public Class LongTerm
             dr = longTermTable.Rows(i)
             If dr.Item("Reporter") = c Then
                 timeStr = dr.Item("Date") & " " & dr.Item("time")
-                spotTime = CDate(timeStr)
+                spotTime = DateTime.Parse(timeStr, cultureInfo)
                 spotTimeOADate = spotTime.ToOADate
 
                 spotSNR = dr.Item("SNR")
@@ -339,7 +341,7 @@ Public Class LongTerm
         SSNnumbers.Clear()
         KAnumbers.Clear()
 
-        GetSpaceWeather()
+        spaceWeather = GetSpaceWeather()
         ' The range covers whole days, from 00:00:00 on the start date to 23:59:59 on the end
         ' date.
         TimeFromStr = Format(DTP_startDate.Value, "yyyy-MM-dd") + " 00:00:00"
@@ -715,7 +717,7 @@ jump5:
     ''' The returned lists are not what gets plotted. getData reads SSNnumbers and KAnumbers, which
     ''' the fetch functions fill as a side effect.
     ''' </summary>
-    Public Async Sub GetSpaceWeather()
+    Public Async Function GetSpaceWeather() As Task
         Dim startTime = DTP_startDate.Value
         Dim endTime = DTP_endDate.Value
 
@@ -726,7 +728,7 @@ jump5:
 
         KpApDataList = GetKpAp(startTime, endTime)
 
-    End Sub
+    End Function
     ''' <summary>
     ''' Draws one scatter curve per reporter line in reportersStr. longTermTable and pattern must be
     ''' set before this runs.
@@ -836,7 +838,8 @@ jump5:
         queryStr = "http://db1.wspr.live/?query="
 
         ' The field order rx_sign, date, time, snr is what splitLine expects. The date and time
-        ' formats are later joined and parsed with CDate under the current culture.
+        ' formats are later joined and parsed with the invariant cultureInfo, as wspr.live writes
+        ' English month names.
         queryStr = queryStr + "SELECT rx_sign,  DATE_FORMAT(time,'%d-%b-%y') AS spotdate,DATE_FORMAT(time,'%H:%i:%s') AS spottime,snr FROM wspr.rx "
         queryStr = queryStr + "WHERE (tx_sign='" + callSign +
             "') AND (time >= '" + Format(DTP_startDate.Value, "yyyy-MM-dd") + " 00:00" +
@@ -911,6 +914,7 @@ jump5:
         i = 0
 
         bg()
+        Await spaceWeather
 
         ' Start with calculating the Sunspots numbers
         ' The Sunspots are only updated once a day.

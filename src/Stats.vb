@@ -208,7 +208,7 @@ Public Class Stats
             queryURL = "http://db1.wspr.live/?query="
             queryURL = queryURL & "SELECT COUNT(tx_sign) FROM wspr.rx "
             If chk_MinDistance.Checked = True Then
-                queryURL = queryURL & "WHERE (distance> '" & sysSet.minKMtoRep.ToString & "') AND (band='" & Frequency & "') AND (tx_sign='" & SqlText(MainCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY tx_sign FORMAT csv;"
+                queryURL = queryURL & "WHERE (distance>='" & sysSet.minKMtoRep.ToString & "') AND (band='" & Frequency & "') AND (tx_sign='" & SqlText(MainCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY tx_sign FORMAT csv;"
                 Debug.Print(queryURL)
                 resultStr = Await RQ.runQuery(queryURL)
                 ' Val of empty text is 0, so a count with no rows shows "- - -".
@@ -228,7 +228,7 @@ Public Class Stats
             queryURL = "http://db1.wspr.live/?query="
             queryURL = queryURL & "SELECT COUNT(DISTINCT rx_sign) as counts FROM wspr.rx "
             If chk_MinDistance.Checked = True Then
-                queryURL = queryURL & "WHERE (distance> '" & sysSet.minKMtoRep.ToString & "') AND (band='" & Frequency & "') AND (tx_sign='" & SqlText(MainCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY rx_sign FORMAT csv;"
+                queryURL = queryURL & "WHERE (distance>='" & sysSet.minKMtoRep.ToString & "') AND (band='" & Frequency & "') AND (tx_sign='" & SqlText(MainCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY rx_sign FORMAT csv;"
                 resultStr = Await RQ.runQuery(queryURL)
                 ' GROUP BY rx_sign returns one CSV line per receiving station, so the number of
                 ' non-empty lines is the reporter count. The per-line counts are not read.
@@ -340,95 +340,95 @@ Public Class Stats
                 stats_DBM_Comp = "- - -"
                 stats_Nspots_Comp = "- - -"
                 stats_Nreporters_Comp = "- - -"
-                stats_Nspots_Comp = "- - -"
+                stats_SNR_Comp = "- - -"
                 stats_MaxDist_Comp = "- - -"
                 stats_Azim_Comp = "- - -"
                 stats_BESTDX_Comp = "- - -"
             Else
                 stats_DBM_Comp = resultStr
-            End If
-            '*** Nspots
-            queryURL = "http://db1.wspr.live/?query="
-            queryURL = queryURL & "SELECT COUNT(tx_sign) FROM wspr.rx "
-            If chk_MinDistance.Checked = True Then
-                queryURL = queryURL & "WHERE (distance>='" & sysSet.minKMtoRep & "') AND (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY tx_sign FORMAT csv;"
-                Debug.Print(queryURL)
-                resultStr = Await RQ.runQuery(queryURL)
-                If Val(resultStr) = 0 Then
-                    stats_Nspots_Comp = "- - -"
+                '*** Nspots
+                queryURL = "http://db1.wspr.live/?query="
+                queryURL = queryURL & "SELECT COUNT(tx_sign) FROM wspr.rx "
+                If chk_MinDistance.Checked = True Then
+                    queryURL = queryURL & "WHERE (distance>='" & sysSet.minKMtoRep & "') AND (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY tx_sign FORMAT csv;"
+                    Debug.Print(queryURL)
+                    resultStr = Await RQ.runQuery(queryURL)
+                    If Val(resultStr) = 0 Then
+                        stats_Nspots_Comp = "- - -"
+                    Else
+                        stats_Nspots_Comp = resultStr
+                    End If
                 Else
+                    queryURL = queryURL & "WHERE (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY tx_sign FORMAT csv;"
+                    resultStr = Await RQ.runQuery(queryURL)
                     stats_Nspots_Comp = resultStr
                 End If
-            Else
-                queryURL = queryURL & "WHERE (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY tx_sign FORMAT csv;"
-                resultStr = Await RQ.runQuery(queryURL)
-                stats_Nspots_Comp = resultStr
-            End If
-            Debug.Print("Comp Nspots " & stats_Nspots_Comp.ToString)
-            '*** Nreporters
-            queryURL = "http://db1.wspr.live/?query="
-            queryURL = queryURL & "SELECT COUNT(DISTINCT rx_sign) as counts FROM wspr.rx "
-            If chk_MinDistance.Checked = True Then
-                queryURL = queryURL & "WHERE (distance>='" & sysSet.minKMtoRep & "') AND (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY rx_sign FORMAT csv;"
-                resultStr = Await RQ.runQuery(queryURL)
-                stats_ArrayString = resultStr.Split(New String() {vbLf}, StringSplitOptions.RemoveEmptyEntries)
-                recordsCount = stats_ArrayString.Length
-                If recordsCount = 0 Then
-                    stats_Nreporters_Comp = "- - -"
+                Debug.Print("Comp Nspots " & stats_Nspots_Comp.ToString)
+                '*** Nreporters
+                queryURL = "http://db1.wspr.live/?query="
+                queryURL = queryURL & "SELECT COUNT(DISTINCT rx_sign) as counts FROM wspr.rx "
+                If chk_MinDistance.Checked = True Then
+                    queryURL = queryURL & "WHERE (distance>='" & sysSet.minKMtoRep & "') AND (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY rx_sign FORMAT csv;"
+                    resultStr = Await RQ.runQuery(queryURL)
+                    stats_ArrayString = resultStr.Split(New String() {vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                    recordsCount = stats_ArrayString.Length
+                    If recordsCount = 0 Then
+                        stats_Nreporters_Comp = "- - -"
+                    Else
+                        stats_Nreporters_Comp = recordsCount.ToString
+                    End If
                 Else
+                    queryURL = queryURL & "WHERE (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY rx_sign FORMAT csv;"
+                    resultStr = Await RQ.runQuery(queryURL)
+                    stats_ArrayString = resultStr.Split(New String() {vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                    recordsCount = stats_ArrayString.Length
                     stats_Nreporters_Comp = recordsCount.ToString
                 End If
-            Else
-                queryURL = queryURL & "WHERE (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY rx_sign FORMAT csv;"
+                '*** SNR
+                queryURL = "http://db1.wspr.live/?query="
+                queryURL = queryURL & "SELECT MAX(snr) FROM wspr.rx "
+                If chk_MinDistance.Checked = True Then
+                    queryURL = queryURL & "WHERE (distance>='" & sysSet.minKMtoRep & "') AND  (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') FORMAT csv;"
+                Else
+                    queryURL = queryURL & "WHERE (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') FORMAT csv;"
+                End If
                 resultStr = Await RQ.runQuery(queryURL)
-                stats_ArrayString = resultStr.Split(New String() {vbLf}, StringSplitOptions.RemoveEmptyEntries)
-                recordsCount = stats_ArrayString.Length
-                stats_Nreporters_Comp = recordsCount.ToString
-            End If
-            '*** SNR
-            queryURL = "http://db1.wspr.live/?query="
-            queryURL = queryURL & "SELECT MAX(snr) FROM wspr.rx "
-            If chk_MinDistance.Checked = True Then
-                queryURL = queryURL & "WHERE (distance>='" & sysSet.minKMtoRep & "') AND  (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') FORMAT csv;"
-            Else
-                queryURL = queryURL & "WHERE (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') FORMAT csv;"
-            End If
-            resultStr = Await RQ.runQuery(queryURL)
-            stats_SNR_Comp = Val(resultStr).ToString
-            '*** Max dist
-            queryURL = "http://db1.wspr.live/?query="
-            queryURL = queryURL & "SELECT MAX(distance) FROM wspr.rx "
-            If chk_MinDistance.Checked = True Then
-                queryURL = queryURL & "WHERE (distance>='" & sysSet.minKMtoRep & "') AND   (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59')  FORMAT csv;"
-            Else
-                queryURL = queryURL & "WHERE (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59')  FORMAT csv;"
-            End If
-            resultStr = Await RQ.runQuery(queryURL)
-            If Val(resultStr) = 0 Then
-                stats_MaxDist_Comp = "- - -"
-            Else
-                stats_MaxDist_Comp = Val(resultStr)
-            End If
-            '*** azim
-            queryURL = "http://db1.wspr.live/?query="
-            queryURL = queryURL & "SELECT azimuth FROM wspr.rx "
-            If stats_MaxDist_Comp = "- - -" Then
-                stats_Azim_Comp = "- - -"
-            Else
-                queryURL = queryURL & "WHERE (band='" & Frequency & "') AND (distance='" & stats_MaxDist_Comp & "')  AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY azimuth FORMAT csv;"
+                stats_SNR_Comp = Val(resultStr).ToString
+                '*** Max dist
+                queryURL = "http://db1.wspr.live/?query="
+                queryURL = queryURL & "SELECT MAX(distance) FROM wspr.rx "
+                If chk_MinDistance.Checked = True Then
+                    queryURL = queryURL & "WHERE (distance>='" & sysSet.minKMtoRep & "') AND   (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59')  FORMAT csv;"
+                Else
+                    queryURL = queryURL & "WHERE (band='" & Frequency & "') AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59')  FORMAT csv;"
+                End If
                 resultStr = Await RQ.runQuery(queryURL)
-                stats_Azim_Comp = Val(resultStr).ToString
-            End If
-            '*** rx_sign (BEST DX)
-            queryURL = "http://db1.wspr.live/?query="
-            queryURL = queryURL & "SELECT rx_sign FROM wspr.rx "
-            If stats_MaxDist_Comp = "- - -" Then
-                stats_BESTDX_Comp = "- - -"
-            Else
-                queryURL = queryURL & "WHERE (band='" & Frequency & "') AND (distance='" & stats_MaxDist_Comp & "')  AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY rx_sign FORMAT csv;"
-                resultStr = Await RQ.runQuery(queryURL)
-                resultStr = Replace(resultStr, """", "")
-                stats_BESTDX_Comp = resultStr
+                If Val(resultStr) = 0 Then
+                    stats_MaxDist_Comp = "- - -"
+                Else
+                    stats_MaxDist_Comp = Val(resultStr)
+                End If
+                '*** azim
+                queryURL = "http://db1.wspr.live/?query="
+                queryURL = queryURL & "SELECT azimuth FROM wspr.rx "
+                If stats_MaxDist_Comp = "- - -" Then
+                    stats_Azim_Comp = "- - -"
+                Else
+                    queryURL = queryURL & "WHERE (band='" & Frequency & "') AND (distance='" & stats_MaxDist_Comp & "')  AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY azimuth FORMAT csv;"
+                    resultStr = Await RQ.runQuery(queryURL)
+                    stats_Azim_Comp = Val(resultStr).ToString
+                End If
+                '*** rx_sign (BEST DX)
+                queryURL = "http://db1.wspr.live/?query="
+                queryURL = queryURL & "SELECT rx_sign FROM wspr.rx "
+                If stats_MaxDist_Comp = "- - -" Then
+                    stats_BESTDX_Comp = "- - -"
+                Else
+                    queryURL = queryURL & "WHERE (band='" & Frequency & "') AND (distance='" & stats_MaxDist_Comp & "')  AND (tx_sign='" & SqlText(CompCall) & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY rx_sign FORMAT csv;"
+                    resultStr = Await RQ.runQuery(queryURL)
+                    resultStr = Replace(resultStr, """", "")
+                    stats_BESTDX_Comp = resultStr
+                End If
             End If
 
             stats_DR = bh.NewRow

@@ -106,22 +106,42 @@ Public Class AnalysisTests
         Dim rows = Run(Function() grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join(vbTab, columns.Select(Function(c) CStr(r.Cells(c).Value).Trim()))).ToArray())
         Dim expected = {"PA1ABC", "PA2XYZ"}.Select(Function(c) Db("SELECT '" & c & "', min(power), count(*), count(DISTINCT rx_sign), max(snr), max(distance), arg_max(azimuth, distance), arg_max(rx_sign, distance) FROM wspr.rx WHERE tx_sign='" & c & "' AND band=7 AND time >= '2025-12-31 00:00:00' AND time <= '2025-12-31 23:59:59'")(0))
         Assert.Equal(expected, rows)
+        ' A compare call without spots in the period shows the no-data marker in every column.
+        Run(Sub()
+                Program.Forms.Stats.Close()
+                sysSet.CompCall = "ZZ9ZZZ" : CompCall = "ZZ9ZZZ"
+                Program.Forms.Frm_WSPRextract.StatsToolStripMenuItem.PerformClick()
+                grid = Program.Forms.Stats.DGV
+            End Sub)
+        Assert.True(WaitFor(Function() grid.Rows.Cast(Of DataGridViewRow).Any(Function(r) "Comp".Equals(r.Cells("Main-Comp").Value))))
+        Dim comp = Run(Function() grid.Rows.Cast(Of DataGridViewRow).First(Function(r) "Comp".Equals(r.Cells("Main-Comp").Value)))
+        Assert.Equal("ZZ9ZZZ" & String.Concat(Enumerable.Repeat(vbTab & "- - -", 7)), Run(Function() String.Join(vbTab, columns.Select(Function(c) CStr(comp.Cells(c).Value).Trim()))))
         Run(Sub() Program.Forms.Stats.Close())
     End Sub
 
-    <Fact>
-    Public Sub CompareSpotsPairsTheSpotsOfBothCallsPerSlot()
+    ''' <summary>
+    ''' Over the whole demo window; one where the compare call alone has the first slot and its last
+    ''' slot holds one spot; one where the main call alone has the last slot.
+    ''' </summary>
+    <Theory>
+    <InlineData("07:00", "19:00")>
+    <InlineData("08:10", "13:00")>
+    <InlineData("08:50", "19:00")>
+    Public Sub CompareSpotsPairsTheSpotsOfBothCallsPerSlot(startTime As String, endTime As String)
         Run(Sub()
                 Settings(True)
+                sysSet.startTimeStr = startTime & ":00" : sysSet.endTimeStr = endTime & ":00"
                 Program.Forms.Frm_WSPRextract.CompareSpotsToolStripMenuItem.PerformClick()
             End Sub)
         Assert.True(Run(Function() Program.Forms.Compare_Spots.Visible))
         Dim actual = Run(Function() ShortTermCompare.Rows.Cast(Of DataRow).Where(Function(r) r("Time") <> "").Select(Function(r) String.Join(vbTab, r("Time"), r("PA1ABC"), r("SNR-1"), r("PA2XYZ"), r("SNR-2"))).OrderBy(Function(l) l).ToArray())
-        Dim slots = "SELECT rx_sign, snr, strftime(time, '%H:%M') AS slot FROM wspr.rx WHERE band=7 AND time >= '2025-12-31 07:00:00' AND time <= '2025-12-31 19:00:00' AND tx_sign="
+        Dim period = $" FROM wspr.rx WHERE band=7 AND time >= '2025-12-31 {startTime}:00' AND time <= '2025-12-31 {endTime}:00' AND tx_sign="
+        Dim slots = "SELECT rx_sign, snr, strftime(time, '%H:%M') AS slot" & period
         Dim expected = Db("SELECT coalesce(a.slot, b.slot), coalesce(a.rx_sign, ''), coalesce(CAST(a.snr AS VARCHAR), ''), coalesce(b.rx_sign, ''), coalesce(CAST(b.snr AS VARCHAR), '') FROM (" & slots & "'PA1ABC') a FULL OUTER JOIN (" & slots & "'PA2XYZ') b ON a.slot = b.slot AND a.rx_sign = b.rx_sign").OrderBy(Function(l) l).ToArray()
         Assert.Equal(expected, actual)
         Run(Sub() Program.Forms.Frm_WSPRextract.TwoTablesToolStripMenuItem.PerformClick())
-        Assert.Equal({"MAIN:196", "COMP:220"}, Run(Function() {Program.Forms.twoTables.lbl_Main.Text, Program.Forms.twoTables.lbl_Comp.Text}))
+        Assert.Equal({"MAIN:" & Db("SELECT count(*)" & period & "'PA1ABC'")(0), "COMP:" & Db("SELECT count(*)" & period & "'PA2XYZ'")(0)},
+                     Run(Function() {Program.Forms.twoTables.lbl_Main.Text, Program.Forms.twoTables.lbl_Comp.Text}))
         Run(Sub()
                 Program.Forms.twoTables.Close()
                 Program.Forms.Compare_Spots.Close()
