@@ -67,6 +67,8 @@ Public Class Alarm_Setting
 
             ' Send blocks the UI thread until the server answers or the client timeout expires.
             smtp.Send(mail)
+            mail.Dispose()
+            smtp.Dispose()
             MsgBox("TEST mail is send!")
 
         Catch ex As Exception
@@ -119,7 +121,7 @@ Public Class Alarm_Setting
 
     ''' <summary>
     ''' This runs each time focus leaves the box while it is enabled. Answering No keeps it
-    ''' editable. Yes locks the box, disables the mail checkbox and stores the address.
+    ''' editable. Yes locks the box and stores the address.
     ''' </summary>
     Private Sub txt_MailTo_Validated(sender As Object, e As EventArgs) Handles txt_MailTo.Validated
         Dres = MessageBox.Show("Are you 100% sure this is the e-mail address you want to mail the warnings to?" &
@@ -130,7 +132,6 @@ Public Class Alarm_Setting
 
         End If
 
-        chk_sendMail.Enabled = False
         txt_MailTo.Enabled = False
         btn_testMail.Enabled = True
         sysSet.myEmail = txt_MailTo.Text
@@ -529,6 +530,8 @@ Public Class Alarm_Setting
     Private Sub chk_Continent_CheckedChanged(sender As Object, e As EventArgs) Handles chk_Continent.CheckedChanged
         If chk_Continent.Checked = True Then
             cbo_Continent.Visible = True
+        Else
+            cbo_Continent.Visible = False
         End If
     End Sub
 
@@ -633,10 +636,9 @@ Public Class Alarm_Setting
                     Reporter_Table_Main_Copy.Rows.Add(newRow)
                 Next
 
-                ' When the count did not grow, or on the first tick, this leaves after re-seeding
-                ' the snapshot. The repeat-reporter check below is skipped on that tick, and
-                ' Speaking and the indicator colour are left as they were.
-                Exit Function
+                ' When the count did not grow, or on the first tick, this goes on to the
+                ' repeat-reporter check after re-seeding the snapshot.
+                GoTo checkReporterAgain
 
             End If
 
@@ -693,6 +695,8 @@ Public Class Alarm_Setting
                             ' Body starts empty, so += leaves only this sentence.
                             mail.Body += (rn & " is located in " & qra & " and reported an SNR value of " & snr & " dB.")                 ' add the email body from your variable
                             smtp.Send(mail)
+                            mail.Dispose()
+                            smtp.Dispose()
 
                         Catch ex As Exception
                         End Try
@@ -798,6 +802,7 @@ Public Class Alarm_Setting
         End If
 
         '01.08.2025 opmerking no error message on screen ==================
+checkReporterAgain:
         If chk_ReporterAgain.Checked = True Then
 
             'check if some selected reporter reports again
@@ -869,7 +874,6 @@ Public Class Alarm_Setting
 
         End If
 
-        ' This line is not reached on the early exit above.
         Speaking = False
         Frm_WSPRextract.pb_Speech.BackColor = Color.Red
 
@@ -893,7 +897,8 @@ Public Class Alarm_Setting
     ''' exception surfaces at the await.
     ''' </summary>
     Private Async Function sayCallSignAsync(T As String) As Task
-
+        ' The rate is read here, on the UI thread, not in the speech task.
+        Dim speechRate As Integer = CInt(ud_SpeechSpeed.Value)
 
         Await Task.Run(Sub()
 
@@ -904,7 +909,7 @@ Public Class Alarm_Setting
                            LocalVoice.Voice = Voices2.Item(sysSet.voiceIndex)
                            ' The rate comes from the up-down control, limited to -2 to 2 by its
                            ' designer settings.
-                           LocalVoice.Rate = CInt(ud_SpeechSpeed.Value)
+                           LocalVoice.Rate = speechRate
                            LocalVoice.Volume = 100
                            LocalVoice.Speak(speechText, SpeechVoiceSpeakFlags.SVSFlagsAsync)
                            ' An asynchronous Speak followed by an unlimited wait means the task

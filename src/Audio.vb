@@ -6,7 +6,7 @@ Public Class Audio
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim voice As New SpeechLib.SpVoice
         Dim voices = voice.GetVoices
-        voice.Voice = voices.Item(1) '0:English-US/Microsoft Zira Desktop
+        If voices.Count > 1 Then voice.Voice = voices.Item(1) '0:English-US/Microsoft Zira Desktop
         ' https://learn.microsoft.com/en-us/previous-versions/windows/desktop/ee413564(v=vs.85)
         ' https://learn.microsoft.com/en-us/previous-versions/windows/desktop/ms723627(v=vs.85)
         voice.Rate = 0 ' -10 To 10.
@@ -41,8 +41,6 @@ Public Class Audio
 
             synthesizer.Voice = voices.Item(index)
         End If
-        '' setting it here
-        synthesizer.Voice = voices.Item(1) '0:English-US/Microsoft Zira Desktop
 
         synthesizer.Rate = 0
         synthesizer.Volume = 100
@@ -84,8 +82,6 @@ Public Class Audio
 
             synthesizer.Voice = voices.Item(index)
         End If
-        '' setting it here
-        synthesizer.Voice = voices.Item(1) '0:English-US/Microsoft Zira Desktop
 
         synthesizer.Rate = 0
         synthesizer.Volume = 100
@@ -97,11 +93,12 @@ Public Class Audio
                 Exit Sub
             End If
 
+            ' Escapes < & > " and ' so the text stays text inside the SSML below.
+            inputText = Security.SecurityElement.Escape(inputText)
             ' Turns [pause=1.5] into <silence msec="1500"/>, and [pause=0.25] into 250 ms.
             ' Invariant culture keeps "." as the decimal point on any locale.
             inputText = Regex.Replace(inputText, "\[pause=(\d+(\.\d+)?)\]", Function(m) $"<silence msec=""{CInt(Double.Parse(m.Groups(1).Value, Globalization.CultureInfo.InvariantCulture) * 1000)}""/>")
-            ' SVSFIsXML needs one SSML root element. The text goes in unescaped, so any < or & in
-            ' it is read as markup.
+            ' SVSFIsXML needs one SSML root element.
             inputText = "<speak version=""1.0"" xmlns=""http://www.w3.org/2001/10/synthesis"">" & inputText & "</speak>"
 
             ' Speaks synchronously, so the form does not respond until speech ends.

@@ -21,8 +21,13 @@ Public Class MapTransform
 
     Private Sub btn_CreateMap_Click(sender As Object, e As EventArgs) Handles btn_CreateMap.Click
         ' The locator is reparsed on each click so edits take effect. Lat and lon below are read
-        ' back from the 3-decimal text.
-        MaidenheadToLatLon(txt_QRAcentre.Text)
+        ' back from the 3-decimal text. A locator shorter than 4 characters is refused.
+        Try
+            MaidenheadToLatLon(txt_QRAcentre.Text)
+        Catch ex As ArgumentException
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
         Dim srcBmp As New Bitmap(currentMap) ' Your Mercator projection map
         Dim outputSize As Integer = 750      ' Size of the output azim square
         Dim lat As Double = CDbl(txt_Lat.Text)           ' Latitude at center
@@ -30,8 +35,10 @@ Public Class MapTransform
 
         ' NOW calculate!
         Dim azimMap = RenderAzimuthalEquidistant(srcBmp, outputSize, lat, lon)
+        srcBmp.Dispose()
 
         ' Display azimMap
+        If pb_Azim.Image IsNot Nothing Then pb_Azim.Image.Dispose()
         pb_Azim.Image = azimMap
     End Sub
 
@@ -78,10 +85,10 @@ Public Class MapTransform
         ' For debugging
         txt_Lon.Text = Format(lon, "0.000")
         txt_Lat.Text = Format(lat, "0.000")
-        ' The pixel scale assumes the 1500 by 750 map box. Longitude 4.458 gives column 768 and
-        ' latitude 52.146 gives 592.
+        ' The pixel scale assumes the 1500 by 750 map box, north at the top. Longitude 4.458 gives
+        ' column 768 and latitude 52.146 gives row 157.
         txt_PixLon.Text = CStr(Int(750 + (lon / 180) * 750))
-        txt_PixLat.Text = CStr(Int(375 + (lat / 90) * 375))
+        txt_PixLat.Text = CStr(Int(375 - (lat / 90) * 375))
 
     End Sub
 

@@ -21,9 +21,13 @@ Public Class WSPR_Activity
 
     ''' <summary>
     ''' Gives every band its own fresh map Image from currentMap, which also clears all dots drawn
-    ''' so far. Image.FromFile keeps the file open while the Image lives.
+    ''' so far. Image.FromFile keeps the file open while the Image lives, so the previous Images are
+    ''' disposed first.
     ''' </summary>
     Private Sub InitMaps()
+        For Each pb In {pb_LF, pb_MF, pb_160m, pb_80m, pb_60m, pb_40m, pb_30m, pb_20m, pb_17m, pb_15m, pb_12m, pb_10m, pb_6m, pb_4m, pb_2m, pb_70cm, pb_23cm}
+            If pb.Image IsNot Nothing Then pb.Image.Dispose()
+        Next
         pb_LF.Image = Image.FromFile(currentMap)
         ' StretchImage makes the picture fill the whole box, so plotLonLat can scale by the box
         ' size instead of the image size.
@@ -342,6 +346,8 @@ Public Class WSPR_Activity
         g.DrawRectangle(pl, r)
         g.FillRectangle(sBrush, r)
         pl.Dispose()
+        sBrush.Dispose()
+        g.Dispose()
     End Sub
 
     ''' <summary>

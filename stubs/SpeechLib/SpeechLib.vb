@@ -1,5 +1,6 @@
 ' Stand-in for the SAPI speech COM library (SpeechLib) that is not to be had here.
-' It speaks nothing: Speak writes the text it is given to standard output.
+' It speaks nothing: Speak writes the text it is given to standard output; with SVSFIsXML the text
+' is read as XML, as SAPI reads SSML, and its text content is written.
 Namespace SpeechLib
 
     Public Enum SpeechVoiceSpeakFlags
@@ -50,6 +51,7 @@ Namespace SpeechLib
         End Function
 
         Public Function Speak(Text As String, Optional Flags As SpeechVoiceSpeakFlags = SpeechVoiceSpeakFlags.SVSFDefault) As Integer
+            If (Flags And SpeechVoiceSpeakFlags.SVSFIsXML) <> 0 Then Text = System.Xml.Linq.XElement.Parse(Text).Value
             Console.Out.WriteLine("SPEAK: " & Text)
             Console.Out.Flush()
             Return 0

@@ -70,6 +70,16 @@ Public Class AlarmMapTests
         Dim mails = MailsTo(address)
         Assert.Equal(expected.Length, mails.Length)
         Assert.All(expected, Sub(c) Assert.Contains(mails, Function(m) m.Contains("Subject: WSPR [new reporter] " & c & vbCrLf)))
+        ' With no reporter added since, the next check still looks for the chosen reporter in the
+        ' main call's latest spots.
+        Dim again = Db("SELECT rx_sign FROM wspr.rx WHERE tx_sign='PA1ABC' AND time=(SELECT max(time) FROM wspr.rx WHERE tx_sign='PA1ABC') ORDER BY rx_sign")(0)
+        Run(Sub()
+                MainCall = "PA1ABC"
+                form.chk_ReporterAgain.Checked = True
+                form.cbo_Reporters.Text = again
+                form.Timer_AlarmsCheck.Enabled = True
+            End Sub)
+        Assert.True(WaitFor(Function() form.RTB.Lines.Any(Function(l) l.Contains("Repeat: ") And l.Contains(again))))
         Run(Sub() form.ExitToolStripMenuItem.PerformClick())
         Assert.True(Run(Function() form.IsDisposed))
     End Sub
@@ -132,6 +142,14 @@ Public Class AlarmMapTests
         Assert.Equal(52.104, CDbl(Run(Function() form.txt_Lat.Text)), 3)
         Assert.Equal(5.125, CDbl(Run(Function() form.txt_Lon.Text)), 3)
         Assert.Equal(New Size(750, 750), Run(Function() form.pb_Azim.Image.Size))
+        ' A locator of less than four characters is refused with a message; the map stays.
+        Dim count = DialogCaptions.Count
+        Run(Sub()
+                form.txt_QRAcentre.Text = "JO"
+                form.btn_CreateMap.PerformClick()
+            End Sub)
+        Assert.Equal(count + 1, DialogCaptions.Count)
+        Assert.Equal(52.104, CDbl(Run(Function() form.txt_Lat.Text)), 3)
         Run(Sub() form.Close())
     End Sub
 
@@ -164,12 +182,14 @@ Public Class AlarmMapTests
                                     Dim form = Program.Forms.Audio
                                     form.Show()
                                     form.Button1.PerformClick()
+                                    form.TextBox2.Text = "73 & <good> DX[pause=0.5] de PA1ABC"
                                     form.Button2.PerformClick()
                                     texts = {form.TextBox1.Text, form.TextBox2.Text}
                                     form.Close()
                                 End Sub, Function() True)
             Assert.Equal("SPEAK: " & texts(0), speech(0))
-            Assert.EndsWith(">" & texts(1) & "</speak>", speech(1))
+            ' The second box is spoken as SSML: its text as typed, the pause as silence.
+            Assert.Equal("SPEAK: 73 & <good> DX de PA1ABC", speech(1))
         Finally
             Console.SetIn(savedIn)
         End Try
