@@ -4,6 +4,8 @@ Public Class AllActiveTX
     Private WC As New Class_WSPR_Calculations
     Private RQ As New Class_Run_WSPR_Queries
     Private frmLoaded As Boolean = False
+    ' Counts the station queries sent, so only the answer to the latest is shown.
+    Private queryCount As Integer = 0
 
     Private Sub AllActiveTX_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim b As String 'band frequency
@@ -98,7 +100,11 @@ Public Class AllActiveTX
         ' The time filter spans whole days, from 00:00:00 of the start date to 23:59:59 of the end
         ' date. Grouping by power too means a station heard at two power levels gives two rows.
         Dim Str_Query As String = "http://db1.wspr.live/?query=SELECT tx_sign, UPPER(tx_loc) as QRA,power, COUNT(tx_sign) as Nspots FROM wspr.rx WHERE (tx_sign<> '" & mainCall & "') AND (LENGTH(tx_loc)='6') AND (band='" & band & "') AND (power>='" & ud_PowerLow.Value & "') AND (power<='" & ud_PowerHigh.Value & "') AND (time >= '" & Format(sysSet.startDate, "yyyy-MM-dd") & " 00:00:00') AND (time <= '" & Format(sysSet.endDate, "yyyy-MM-dd") & " 23:59:59') GROUP BY tx_sign,QRA,power ORDER BY tx_sign ASC FORMAT csv;"
+        queryCount += 1
+        Dim thisQuery As Integer = queryCount
         retVal = Await RQ.runQuery(Str_Query)
+        ' An answer to an older query, overtaken by a newer one, is dropped.
+        If thisQuery <> queryCount Then Exit Sub
 
         ' Cleared after the await, so the table holds only the latest result.
         If allActiveTX_Table.Rows.Count <> 0 Then

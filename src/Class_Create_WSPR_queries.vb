@@ -87,8 +87,8 @@ Public Class Class_Create_WSPR_queries
         ' times give 3, 5 and 9.
         Dim Query_Str As String = "http://db1.wspr.live/?query=SELECT DATE_FORMAT(time,'%H:%i:%s') AS spottime, time AS sorttime,COUNT(tx_sign) as Nspots, SUM(Nspots) OVER(ORDER BY spottime) as Ncum FROM wspr.rx "
         Query_Str += "WHERE (tx_sign='" & SqlText(CallStr) & "') AND (time >= '" & SqlText(Dstart) & " " & SqlText(Tstart) & "') AND (time <= '" & SqlText(Dend) & " " & SqlText(Tend) & "') AND (distance >= '" & minDist & "')"
-        If SNRmax <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
-        If SNRmin <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
+        If SNRmin <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
+        If SNRmax <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
         Select Case bandIndex
             Case 0
                 Query_Str += " AND (band='-1')"
@@ -184,8 +184,8 @@ Public Class Class_Create_WSPR_queries
         Dim count As Integer: count = Cnt
         Dim Query_Str As String = "http://db1.wspr.live/?query=SELECT DATE_FORMAT(time,'%H:%i:%s') AS spottime, time AS sorttime,COUNT(tx_sign) as Nspots, SUM(Nspots) OVER(ORDER BY spottime) as Ncum FROM wspr.rx "
         Query_Str += "WHERE (tx_sign='" & SqlText(CallStr) & "') AND (time >= '" & SqlText(Dstart) & " " & SqlText(Tstart) & "') AND (time <= '" & SqlText(Dend) & " " & SqlText(Tend) & "')"
-        If SNRmax <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
-        If SNRmin <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
+        If SNRmin <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
+        If SNRmax <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
             ' LF is tested first, so it can only start the band clause, never join it with OR.
             If ChkLF Then
                 Select Case count
@@ -435,8 +435,8 @@ Public Class Class_Create_WSPR_queries
         Dim count As Integer: count = Cnt
         Dim Query_Str As String: Query_Str = "http://db1.wspr.live/?query=SELECT " & " tx_sign" & ",MIN(TIMEDIFF(time,NOW())) as mindif,rx_sign,MAX(id) as maxid FROM wspr.rx WHERE (tx_sign='" & SqlText(CallStr) & "')"
         Query_Str += " And (time >= '" & SqlText(Dstart) & " " & SqlText(Tstart) & "') AND (time <= '" & SqlText(Dend) & " " & SqlText(Tend) & "')"
-        If SNRmax <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
-        If SNRmin <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
+        If SNRmin <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
+        If SNRmax <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
         If ChkLF Then
             Select Case count
                 Case 1
@@ -738,8 +738,8 @@ Public Class Class_Create_WSPR_queries
     ''' </summary>
     Public Function addRepConditionals_NEW(ByVal SNRmax As String, ByVal SNRmin As String, ByVal bandIndex As Integer) As String
         Dim Query_Str As String = ""
-        If SNRmax <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
-        If SNRmin <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
+        If SNRmin <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
+        If SNRmax <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
         Select Case bandIndex
             Case 0
                 Query_Str += " AND (band='-1')"
@@ -790,8 +790,8 @@ Public Class Class_Create_WSPR_queries
     ''' </summary>
     Public Function addRepConditionalsSptCnt_NEW(ByVal SNRmax As String, ByVal SNRmin As String, ByVal bandIndex As Integer) As String
         Dim Query_Str As String = ""
-        If SNRmax <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
-        If SNRmin <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
+        If SNRmin <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
+        If SNRmax <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
         Select Case bandIndex
             Case 0
                 Query_Str += " AND (band='-1')"
@@ -841,8 +841,8 @@ Public Class Class_Create_WSPR_queries
         Dim sum As Integer: sum = 0
         Dim count As Integer: count = Cnt
         Dim Query_Str As String = ""
-        If SNRmax <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
-        If SNRmin <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
+        If SNRmin <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
+        If SNRmax <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
 
         If ChkLF Then
             Select Case count
@@ -1083,8 +1083,8 @@ Public Class Class_Create_WSPR_queries
         Dim sum As Integer: sum = 0
         Dim count As Integer: count = Cnt
         Dim Query_Str As String = ""
-        If SNRmax <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
-        If SNRmin <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
+        If SNRmin <> "n.a." Then Query_Str += (" AND (snr>='" & SqlText(SNRmin) & "')")
+        If SNRmax <> "n.a." Then Query_Str += " AND (snr<='" & SqlText(SNRmax) & "')"
 
         If ChkLF Then
             Select Case count

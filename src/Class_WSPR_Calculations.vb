@@ -16,8 +16,12 @@ Public Class Class_WSPR_Calculations
 
         ' Calculate longitude from the first 2 characters
         longitude += (Asc(locator(0)) - Asc("A")) * 20.0 ' Each letter represents 20 degrees
-        longitude += (Asc(locator(2)) - Asc("0")) * 2.0  ' Each digit represents 2 degrees
-        If locator.Length < 6 Then longitude += 1.0 ' Approximation for the middle of the square
+        If locator.Length >= 4 Then
+            longitude += (Asc(locator(2)) - Asc("0")) * 2.0  ' Each digit represents 2 degrees
+            If locator.Length < 6 Then longitude += 1.0 ' Approximation for the middle of the square
+        Else
+            longitude += 10.0 ' Approximation for the middle of the field
+        End If
 
         ' If the locator includes the subsquare (6 characters), refine the longitude
         If locator.Length >= 6 Then
@@ -406,6 +410,9 @@ Public Class Class_WSPR_Calculations
 
 
         ' Aufräumen
+        font.Dispose()
+        blackPen.Dispose()
+        grayPen.Dispose()
         g.Dispose()
 
         Return bitmap
@@ -425,8 +432,8 @@ Public Class Class_WSPR_Calculations
     ''' </summary>
     Public Sub plotDistAzimGraph(bm As PictureBox, mindD As Integer, maxD As Integer, d As Integer, a As Integer)
 
-        ' Both limits zero means a zero span, so nothing is drawn.
-        If mindD = 0 And maxD = 0 Then Exit Sub
+        ' Equal limits mean a zero span, so nothing is drawn.
+        If mindD = maxD Then Exit Sub
         ' Center and radius calculation
         Dim centerX As Integer = bm.Width \ 2
         Dim centerY As Integer = bm.Height \ 2
@@ -449,6 +456,7 @@ Public Class Class_WSPR_Calculations
         g.DrawRectangle(Pen, pointBounds)
         g.FillRectangle(Brush, pointBounds)
         Pen.Dispose()
+        Brush.Dispose()
 
         g.Dispose()
     End Sub
@@ -457,6 +465,7 @@ Public Class Class_WSPR_Calculations
     ''' minSNR -30 and maxSNR 20, s = -30 plots at the centre and s = 20 at the full radius.
     ''' </summary>
     Public Sub plotSNRAzimGraph(bm As PictureBox, minSNR As Integer, maxSNR As Integer, s As Integer, a As Integer)
+        If minSNR = maxSNR Then Exit Sub
 
         ' Center and radius calculation
         Dim centerX As Integer = bm.Width \ 2
@@ -480,11 +489,12 @@ Public Class Class_WSPR_Calculations
         g.DrawRectangle(Pen, pointBounds)
         g.FillRectangle(Brush, pointBounds)
         Pen.Dispose()
+        Brush.Dispose()
 
         g.Dispose()
     End Sub
     Public Sub plotNPLOTSAzimGraph(bm As PictureBox, minNP As Integer, maxNP As Integer, n As Integer, a As Integer)
-        If minNP = 0 And maxNP = 0 Then Exit Sub
+        If minNP = maxNP Then Exit Sub
         ' Center and radius calculation
         Dim centerX As Integer = bm.Width \ 2
         Dim centerY As Integer = bm.Height \ 2
@@ -508,6 +518,7 @@ Public Class Class_WSPR_Calculations
         g.DrawRectangle(Pen, pointBounds)
         g.FillRectangle(Brush, pointBounds)
         Pen.Dispose()
+        Brush.Dispose()
 
         g.Dispose()
     End Sub

@@ -264,9 +264,9 @@ Public Class Config_Queries
             End If
         End If
 
-        ' Historical is True only when both the start and the end day-of-month are lower than
-        ' today's. For example, on day 15 a range of day 10 to day 14 counts as historical.
-        If (Val(Format(DTP_startDate.Value, "dd")) < Val(Format(Now(), "dd"))) And (Val(Format(DTP_endDate.Value, "dd")) < Val(Format(Now(), "dd"))) Then
+        ' Historical is True only when both the start and the end date are before today. For
+        ' example, on 15 May a range of 10 to 14 May, or of 20 to 30 April, counts as historical.
+        If (DTP_startDate.Value.Date < Today) And (DTP_endDate.Value.Date < Today) Then
             Historical = True
         Else
             Historical = False
@@ -452,8 +452,8 @@ Public Class Config_Queries
 
         ' is a start date before a certain date ? than use also the Historical spot data
         ' -------------------------------------------------------------------
-        If (Val(Format(sysSet.startDate, "dd")) < Val(Format(Now(), "dd"))) And (Val(Format(sysSet.endDate, "dd")) < Val(Format(Now(), "dd"))) Then
-            ' This uses the same day-of-month rule as Load, but reads the dates from sysSet
+        If (sysSet.startDate.Date < Today) And (sysSet.endDate.Date < Today) Then
+            ' This uses the same date rule as Load, but reads the dates from sysSet
             ' instead of the pickers.
             Historical = True
         Else
@@ -1191,7 +1191,7 @@ Public Class Config_Queries
             SaveINI()
             chk_LastDates.ForeColor = Color.Red
             Frm_WSPRextract.NVISToolStripMenuItem.Enabled = False
-            If (Val(Format(DTP_startDate.Value, "dd")) < Val(Format(Now(), "dd"))) And (Val(Format(DTP_endDate.Value, "dd")) < Val(Format(Now(), "dd"))) Then
+            If (DTP_startDate.Value.Date < Today) And (DTP_endDate.Value.Date < Today) Then
                 Historical = True
             Else
                 Historical = False
@@ -1213,9 +1213,8 @@ Public Class Config_Queries
     End Function
 
     ''' <summary>
-    ''' This is an Async Sub, so callers return before the lookup finishes and cannot await it. An
-    ''' exception after the first Await is raised on the UI synchronization context, not in the
-    ''' caller.
+    ''' This is an Async Sub, so callers return before the lookup finishes and cannot await it. A
+    ''' failed lookup is shown in a message box and leaves the locator box as it was.
     ''' </summary>
     Public Async Sub getMainStationQRA(ByVal C As String)
 
@@ -1233,23 +1232,29 @@ Public Class Config_Queries
         ' use httpresponse to get the server response
         ' use httpcontent to get the server response content for the http request
 
-        Using client As New HttpClient()
-            Using response As HttpResponseMessage = Await client.GetAsync(request)
-                Using content As HttpContent = response.Content
-                    dataString = Await content.ReadAsStringAsync
+        Try
+            Using client As New HttpClient()
+                Using response As HttpResponseMessage = Await client.GetAsync(request)
+                    ' An error answer is no locator.
+                    response.EnsureSuccessStatusCode()
+                    Using content As HttpContent = response.Content
+                        dataString = Await content.ReadAsStringAsync
 
-                    ' Quotes are removed and the first six characters are uppercased. For example,
-                    ' a body of ab12cd followed by a newline gives AB12CD. An empty body blanks
-                    ' the box. A body shorter than six characters is used as it is.
-                    dataString = Replace(dataString, Chr(34), "")
-                    dataString = UCase(Mid(dataString, 1, 6))
-                    ' Setting Text from code does not raise Validated. sysSet.MainQRA keeps its
-                    ' old value until the user leaves txt_qraMain, and txt_MainCallSign_Validated
-                    ' has already run SaveINI before this line.
-                    txt_qraMain.Text = dataString
+                        ' Quotes are removed and the first six characters are uppercased. For example,
+                        ' a body of ab12cd followed by a newline gives AB12CD. An empty body blanks
+                        ' the box. A body shorter than six characters is used as it is.
+                        dataString = Replace(dataString, Chr(34), "")
+                        dataString = UCase(Mid(dataString, 1, 6))
+                        ' Setting Text from code does not raise Validated. sysSet.MainQRA keeps its
+                        ' old value until the user leaves txt_qraMain, and txt_MainCallSign_Validated
+                        ' has already run SaveINI before this line.
+                        txt_qraMain.Text = dataString
+                    End Using
                 End Using
             End Using
-        End Using
+        Catch ex As Exception
+            Dres = MessageBox.Show("The WSPR database could not be asked about " & C & ": " & ex.Message, "WSPR database error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
 
     End Sub
 
@@ -1269,19 +1274,25 @@ Public Class Config_Queries
         ' use httpresponse to get the server response
         ' use httpcontent to get the server response content for the http request
 
-        Using client As New HttpClient()
-            Using response As HttpResponseMessage = Await client.GetAsync(request)
-                Using content As HttpContent = response.Content
-                    dataString = Await content.ReadAsStringAsync
+        Try
+            Using client As New HttpClient()
+                Using response As HttpResponseMessage = Await client.GetAsync(request)
+                    ' An error answer is no locator.
+                    response.EnsureSuccessStatusCode()
+                    Using content As HttpContent = response.Content
+                        dataString = Await content.ReadAsStringAsync
 
-                    dataString = Replace(dataString, Chr(34), "")
-                    dataString = UCase(Mid(dataString, 1, 6))
-                    ' As in getMainStationQRA, sysSet.CompQRA is not updated here. It is only
-                    ' updated when txt_qraComp is validated.
-                    txt_qraComp.Text = dataString
+                        dataString = Replace(dataString, Chr(34), "")
+                        dataString = UCase(Mid(dataString, 1, 6))
+                        ' As in getMainStationQRA, sysSet.CompQRA is not updated here. It is only
+                        ' updated when txt_qraComp is validated.
+                        txt_qraComp.Text = dataString
+                    End Using
                 End Using
             End Using
-        End Using
+        Catch ex As Exception
+            Dres = MessageBox.Show("The WSPR database could not be asked about " & C & ": " & ex.Message, "WSPR database error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
 
     End Sub
 
@@ -1303,35 +1314,41 @@ Public Class Config_Queries
         ' use httpresponse to get the server response
         ' use httpcontent to get the server response content for the http request
 
-        Using client As New HttpClient()
-            Using response As HttpResponseMessage = Await client.GetAsync(queryStr)
-                Using content As HttpContent = response.Content
-                    dataString = Await content.ReadAsStringAsync
+        Try
+            Using client As New HttpClient()
+                Using response As HttpResponseMessage = Await client.GetAsync(queryStr)
+                    ' An error answer confirms nothing.
+                    response.EnsureSuccessStatusCode()
+                    Using content As HttpContent = response.Content
+                        dataString = Await content.ReadAsStringAsync
 
-                    ' The combination counts as confirmed when both C and Q occur anywhere in the
-                    ' response text, compared without regard to case.
-                    dataString = Replace(dataString, Chr(34), "")
-                    ' check if the call exists in the base
-                    If InStr(dataString, C, CompareMethod.Text) > 0 And InStr(dataString, Q, CompareMethod.Text) > 0 Then
-                        Dres = MessageBox.Show("The Call-Sign // QRA locator combination is confirmed from the WSPR database.", "CallSign-QRA check " & vbTab & C & " in " & Q, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Else
-                        Dres = MessageBox.Show("The Call-Sign // QRA locator combination is UNKNOWN in the WSPR database. Please check the data you have entered." & vbCrLf & vbCrLf & "The station must (have been/be) active in the selected Date/Time range", "CallSign-QRA check " & vbTab & C & " in " & Q, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        ' Unticking chk_Compare_CallSign runs its CheckedChanged handler, which
-                        ' sets CompCall and CompQRA in sysSet to "?" and saves. The Main branch
-                        ' only clears the boxes and leaves sysSet as it was.
-                        If type = "Comp" Then
-                            txt_CompareCallSign.Text = ""
-                            txt_qraComp.Text = ""
-                            chk_Compare_CallSign.Checked = False
+                        ' The combination counts as confirmed when both C and Q occur anywhere in the
+                        ' response text, compared without regard to case.
+                        dataString = Replace(dataString, Chr(34), "")
+                        ' check if the call exists in the base
+                        If InStr(dataString, C, CompareMethod.Text) > 0 And InStr(dataString, Q, CompareMethod.Text) > 0 Then
+                            Dres = MessageBox.Show("The Call-Sign // QRA locator combination is confirmed from the WSPR database.", "CallSign-QRA check " & vbTab & C & " in " & Q, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Else
-                            txt_MainCallSign.Text = ""
-                            txt_qraMain.Text = ""
-                        End If
+                            Dres = MessageBox.Show("The Call-Sign // QRA locator combination is UNKNOWN in the WSPR database. Please check the data you have entered." & vbCrLf & vbCrLf & "The station must (have been/be) active in the selected Date/Time range", "CallSign-QRA check " & vbTab & C & " in " & Q, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            ' Unticking chk_Compare_CallSign runs its CheckedChanged handler, which
+                            ' sets CompCall and CompQRA in sysSet to "?" and saves. The Main branch
+                            ' only clears the boxes and leaves sysSet as it was.
+                            If type = "Comp" Then
+                                txt_CompareCallSign.Text = ""
+                                txt_qraComp.Text = ""
+                                chk_Compare_CallSign.Checked = False
+                            Else
+                                txt_MainCallSign.Text = ""
+                                txt_qraMain.Text = ""
+                            End If
 
-                    End If
+                        End If
+                    End Using
                 End Using
             End Using
-        End Using
+        Catch ex As Exception
+            Dres = MessageBox.Show("The WSPR database could not be asked about " & C & ": " & ex.Message, "WSPR database error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
 
     End Sub
 End Class

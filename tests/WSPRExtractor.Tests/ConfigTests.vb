@@ -41,6 +41,8 @@ Public Class ConfigTests
         Assert.Equal(#12/31/2025#, sysSet.startDate.Date)
         Assert.Equal(#12/31/2025#, sysSet.endDate.Date)
         Assert.Equal({"07:00:00", "19:00:00"}, {Trim(sysSet.startTimeStr), Trim(sysSet.endTimeStr)})
+        ' That day is over, so its data is historical.
+        Assert.True(Historical)
     End Sub
 
     <Fact>
@@ -48,6 +50,10 @@ Public Class ConfigTests
         Dim WC As New Class_WSPR_Calculations
         Assert.Equal(52.104, WC.QraToLatitude("JO22nc"), 3)
         Assert.Equal(5.125, WC.QraToLongitude("JO22nc"), 3)
+        ' A field alone gives the field's centre.
+        Assert.Equal({55.0, 10.0}, {WC.QraToLatitude("JO"), WC.QraToLongitude("JO")})
+        ' Equal scale limits (one spot) draw nothing, as both limits zero do.
+        Run(Sub() WC.plotDistAzimGraph(New PictureBox With {.Size = New Size(400, 300)}, 5000, 5000, 5000, 90))
         ' The band code follows the band chosen in the settings.
         Assert.Equal({-1, 7, 14, 1296}, {0, 5, 7, 16}.Select(Function(i)
                                                                   sysSet.BandIndex = i

@@ -113,20 +113,24 @@ Public Class RetrieveTests
     End Sub
 
     ''' <summary>
-    ''' Issue 3: the spots-per-slot query as Class_Create_WSPR_queries builds it, sent by runQuery.
+    ''' Issue 3: the spots-per-slot query as Class_Create_WSPR_queries builds it, sent by runQuery;
+    ''' with no SNR bounds, and with only a maximum (the minimum left "n.a.").
     ''' </summary>
-    <Fact>
-    Public Async Function SpotsPerSlotQueryAnswersSlotsWithCountsAndRunningTotals() As Task
-        Dim url As String = New Class_Create_WSPR_queries().createCompareSpotsQuery_NEW("PA1ABC", "2025-12-31", "07:00:00", "2025-12-31", "19:00:00", "n.a.", "n.a.", 5, 0)
+    <Theory>
+    <InlineData("n.a.", 99)>
+    <InlineData("-15", -15)>
+    Public Async Function SpotsPerSlotQueryAnswersSlotsWithCountsAndRunningTotals(snrMax As String, highestSnr As Integer) As Task
+        Dim url As String = New Class_Create_WSPR_queries().createCompareSpotsQuery_NEW("PA1ABC", "2025-12-31", "07:00:00", "2025-12-31", "19:00:00", snrMax, "n.a.", 5, 0)
         Dim answer As String = Await New Class_Run_WSPR_Queries().runQuery(url)
         Dim slots = answer.Replace("""", "").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).
             Select(Function(l) l.Split(","c)).Select(Function(f) String.Join(",", f(0), f(2), f(3))).ToList()
         Dim expectedSlots As New List(Of String)
         Dim total As Integer = 0
-        For Each slot In DemoSpots().Where(Function(f) f(7) = "PA1ABC" And f(2) = "7").GroupBy(Function(f) f(1)).OrderBy(Function(g) g.Key)
+        For Each slot In DemoSpots().Where(Function(f) f(7) = "PA1ABC" And f(2) = "7" And CInt(f(15)) <= highestSnr).GroupBy(Function(f) f(1)).OrderBy(Function(g) g.Key)
             total += slot.Count()
             expectedSlots.Add(String.Join(",", slot.Key.Substring(11), slot.Count(), total))
         Next
+        Assert.NotEmpty(expectedSlots)
         Assert.Equal(expectedSlots, slots)
     End Function
 End Class
