@@ -7,7 +7,7 @@ Public Class GraphTests
         Return answer.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) l.Split(","c)).ToArray()
     End Function
 
-    ''' <summary>Slots, azimuth and sorted reporters of one call on 40m, shaped as RetrieveData.4.vb fills them.</summary>
+    ''' <summary>Slots, azimuth and sorted reporters of one call on 40m, shaped as RetrieveData.Fetch.vb fills them.</summary>
     Private Sub Fill(callSign As String, slots As DataTable, azimuth As DataTable, Optional sorted As DataTable = Nothing)
         slots.Clear()
         azimuth.Clear()

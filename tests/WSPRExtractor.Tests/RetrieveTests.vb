@@ -113,7 +113,7 @@ Public Class RetrieveTests
     End Sub
 
     ''' <summary>
-    ''' Issue 3: the spots-per-slot query as Class_Create_WSPR_queries builds it, sent by runQuery;
+    ''' The spots-per-slot query as Class_Create_WSPR_queries builds it, sent by runQuery;
     ''' with no SNR bounds, and with only a maximum (the minimum left "n.a.").
     ''' </summary>
     <Theory>
