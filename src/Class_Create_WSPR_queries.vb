@@ -837,7 +837,7 @@ Public Class Class_Create_WSPR_queries
     ''' grouping follows the same Cnt rule as the other checkbox builders. Rows are ordered by
     ''' sptcnt, the spot-count alias defined in createReportersQuery.
     ''' </summary>
-    Public Function addRepConditionalsSptCnt_OLDD(ByVal Cnt As Integer, ByVal SNRmax As String, ByVal SNRmin As String, ByVal ChkLF As Boolean, ByVal ChkMF As Boolean, ByVal Chk160 As Boolean, ByVal Chk80 As Boolean, ByVal Chk60 As Boolean, ByVal Chk40 As Boolean, ByVal Chk30 As Boolean, ByVal Chk20 As Boolean, ByVal Chk17 As Boolean, ByVal Chk15 As Boolean, ByVal Chk12 As Boolean, ByVal Chk10 As Boolean, ByVal Chk6 As Boolean, ByVal Chk4 As Boolean, ByVal Chk2 As Boolean, ByVal Chk70 As Boolean, ByVal Chk23 As Boolean) As String
+    Public Function addRepConditionalsSptCnt_OLD(ByVal Cnt As Integer, ByVal SNRmax As String, ByVal SNRmin As String, ByVal ChkLF As Boolean, ByVal ChkMF As Boolean, ByVal Chk160 As Boolean, ByVal Chk80 As Boolean, ByVal Chk60 As Boolean, ByVal Chk40 As Boolean, ByVal Chk30 As Boolean, ByVal Chk20 As Boolean, ByVal Chk17 As Boolean, ByVal Chk15 As Boolean, ByVal Chk12 As Boolean, ByVal Chk10 As Boolean, ByVal Chk6 As Boolean, ByVal Chk4 As Boolean, ByVal Chk2 As Boolean, ByVal Chk70 As Boolean, ByVal Chk23 As Boolean) As String
         Dim sum As Integer: sum = 0
         Dim count As Integer: count = Cnt
         Dim Query_Str As String = ""

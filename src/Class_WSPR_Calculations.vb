@@ -426,14 +426,14 @@ Public Class Class_WSPR_Calculations
         Return Math.Cos(degrees * Math.PI / 180)
     End Function
     ''' <summary>
-    ''' d is drawn at d / (maxD - mindD) of the radius along bearing a, clockwise from up, matching
+    ''' d is drawn at d / (maxD - minD) of the radius along bearing a, clockwise from up, matching
     ''' DrawPolarGrid. With a span of 10000, d 5000, a 90 and radius 110, the dot lands 55 pixels
     ''' right.
     ''' </summary>
-    Public Sub plotDistAzimGraph(bm As PictureBox, mindD As Integer, maxD As Integer, d As Integer, a As Integer)
+    Public Sub plotDistAzimGraph(bm As PictureBox, minD As Integer, maxD As Integer, d As Integer, a As Integer)
 
         ' Equal limits mean a zero span, so nothing is drawn.
-        If mindD = maxD Then Exit Sub
+        If minD = maxD Then Exit Sub
         ' Center and radius calculation
         Dim centerX As Integer = bm.Width \ 2
         Dim centerY As Integer = bm.Height \ 2
@@ -443,8 +443,8 @@ Public Class Class_WSPR_Calculations
         Dim g As Graphics = bm.CreateGraphics()
 
         ' Scale and position the point
-        centerX = centerX + Int(SinDeg(a) * d / (maxD - mindD) * radius)
-        centerY = centerY + Int(-CosDeg(a) * d / (maxD - mindD) * radius)
+        centerX = centerX + Int(SinDeg(a) * d / (maxD - minD) * radius)
+        centerY = centerY + Int(-CosDeg(a) * d / (maxD - minD) * radius)
 
         Dim elps = 4
         ' Draw the point with elps pixels

@@ -43,7 +43,7 @@ Partial Class Compare_Spots
         Me.PictureBox5 = New System.Windows.Forms.PictureBox()
         Me.PictureBox6 = New System.Windows.Forms.PictureBox()
         Me.PictureBox7 = New System.Windows.Forms.PictureBox()
-        Me.pb_Color2030 = New System.Windows.Forms.PictureBox()
+        Me.pb_Color_2030 = New System.Windows.Forms.PictureBox()
         Me.chk_lvl4030 = New System.Windows.Forms.CheckBox()
         Me.chk_lvl3020 = New System.Windows.Forms.CheckBox()
         Me.chk_lvl2010 = New System.Windows.Forms.CheckBox()
@@ -70,7 +70,7 @@ Partial Class Compare_Spots
         CType(Me.PictureBox5, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PictureBox6, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PictureBox7, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.pb_Color2030, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.pb_Color_2030, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pb_Color_1020, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pb_Color_010, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pb_Color_100, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -153,7 +153,7 @@ Partial Class Compare_Spots
         Me.GroupBox1.Controls.Add(Me.PictureBox5)
         Me.GroupBox1.Controls.Add(Me.PictureBox6)
         Me.GroupBox1.Controls.Add(Me.PictureBox7)
-        Me.GroupBox1.Controls.Add(Me.pb_Color2030)
+        Me.GroupBox1.Controls.Add(Me.pb_Color_2030)
         Me.GroupBox1.Controls.Add(Me.chk_lvl4030)
         Me.GroupBox1.Controls.Add(Me.chk_lvl3020)
         Me.GroupBox1.Controls.Add(Me.chk_lvl2010)
@@ -314,15 +314,15 @@ Partial Class Compare_Spots
         Me.PictureBox7.TabIndex = 30
         Me.PictureBox7.TabStop = False
         '
-        'pb_Color2030
+        'pb_Color_2030
         '
-        Me.pb_Color2030.BackColor = System.Drawing.Color.Black
-        Me.pb_Color2030.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.pb_Color2030.Location = New System.Drawing.Point(123, 35)
-        Me.pb_Color2030.Name = "pb_Color2030"
-        Me.pb_Color2030.Size = New System.Drawing.Size(23, 17)
-        Me.pb_Color2030.TabIndex = 29
-        Me.pb_Color2030.TabStop = False
+        Me.pb_Color_2030.BackColor = System.Drawing.Color.Black
+        Me.pb_Color_2030.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.pb_Color_2030.Location = New System.Drawing.Point(123, 35)
+        Me.pb_Color_2030.Name = "pb_Color_2030"
+        Me.pb_Color_2030.Size = New System.Drawing.Size(23, 17)
+        Me.pb_Color_2030.TabIndex = 29
+        Me.pb_Color_2030.TabStop = False
         '
         'chk_lvl4030
         '
@@ -492,7 +492,7 @@ Partial Class Compare_Spots
         CType(Me.PictureBox5, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox6, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox7, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.pb_Color2030, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.pb_Color_2030, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pb_Color_1020, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pb_Color_010, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pb_Color_100, System.ComponentModel.ISupportInitialize).EndInit()
@@ -523,7 +523,7 @@ Partial Class Compare_Spots
     Friend WithEvents PictureBox5 As PictureBox
     Friend WithEvents PictureBox6 As PictureBox
     Friend WithEvents PictureBox7 As PictureBox
-    Friend WithEvents pb_Color2030 As PictureBox
+    Friend WithEvents pb_Color_2030 As PictureBox
     Friend WithEvents chk_lvl4030 As CheckBox
     Friend WithEvents chk_lvl3020 As CheckBox
     Friend WithEvents chk_lvl2010 As CheckBox

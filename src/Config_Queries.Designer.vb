@@ -64,7 +64,7 @@ Partial Class Config_Queries
         Me.ud_MinKm = New System.Windows.Forms.NumericUpDown()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.btn_LastMonth = New System.Windows.Forms.Button()
-        Me.btn_LastTWoWeeks = New System.Windows.Forms.Button()
+        Me.btn_LastTwoWeeks = New System.Windows.Forms.Button()
         Me.btn_LastWeek = New System.Windows.Forms.Button()
         Me.DTP_endDate = New System.Windows.Forms.DateTimePicker()
         Me.btn_Yesterday = New System.Windows.Forms.Button()
@@ -409,7 +409,7 @@ Partial Class Config_Queries
         Me.GroupBox1.Controls.Add(Me.ud_MinKm)
         Me.GroupBox1.Controls.Add(Me.Label5)
         Me.GroupBox1.Controls.Add(Me.btn_LastMonth)
-        Me.GroupBox1.Controls.Add(Me.btn_LastTWoWeeks)
+        Me.GroupBox1.Controls.Add(Me.btn_LastTwoWeeks)
         Me.GroupBox1.Controls.Add(Me.btn_LastWeek)
         Me.GroupBox1.Controls.Add(Me.DTP_endDate)
         Me.GroupBox1.Controls.Add(Me.btn_Yesterday)
@@ -521,15 +521,15 @@ Partial Class Config_Queries
         Me.ToolTip1.SetToolTip(Me.btn_LastMonth, "Last month spots")
         Me.btn_LastMonth.UseVisualStyleBackColor = True
         '
-        'btn_LastTWoWeeks
+        'btn_LastTwoWeeks
         '
-        Me.btn_LastTWoWeeks.Location = New System.Drawing.Point(11, 276)
-        Me.btn_LastTWoWeeks.Name = "btn_LastTWoWeeks"
-        Me.btn_LastTWoWeeks.Size = New System.Drawing.Size(92, 30)
-        Me.btn_LastTWoWeeks.TabIndex = 51
-        Me.btn_LastTWoWeeks.Text = "Last 14 days"
-        Me.ToolTip1.SetToolTip(Me.btn_LastTWoWeeks, "Last two weeks spots")
-        Me.btn_LastTWoWeeks.UseVisualStyleBackColor = True
+        Me.btn_LastTwoWeeks.Location = New System.Drawing.Point(11, 276)
+        Me.btn_LastTwoWeeks.Name = "btn_LastTwoWeeks"
+        Me.btn_LastTwoWeeks.Size = New System.Drawing.Size(92, 30)
+        Me.btn_LastTwoWeeks.TabIndex = 51
+        Me.btn_LastTwoWeeks.Text = "Last 14 days"
+        Me.ToolTip1.SetToolTip(Me.btn_LastTwoWeeks, "Last two weeks spots")
+        Me.btn_LastTwoWeeks.UseVisualStyleBackColor = True
         '
         'btn_LastWeek
         '
@@ -746,7 +746,7 @@ Partial Class Config_Queries
     Friend WithEvents GroupBox1 As GroupBox
     Friend WithEvents Label1 As Label
     Friend WithEvents btn_LastMonth As Button
-    Friend WithEvents btn_LastTWoWeeks As Button
+    Friend WithEvents btn_LastTwoWeeks As Button
     Friend WithEvents btn_LastWeek As Button
     Friend WithEvents DTP_endDate As DateTimePicker
     Friend WithEvents btn_Yesterday As Button

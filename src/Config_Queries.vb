@@ -238,7 +238,7 @@ Public Class Config_Queries
             btn_Last2days.Enabled = False
             btn_Last3days.Enabled = False
             btn_LastWeek.Enabled = False
-            btn_LastTWoWeeks.Enabled = False
+            btn_LastTwoWeeks.Enabled = False
             btn_LastMonth.Enabled = False
             grp_SNR.Enabled = False
             Me.Text = "Query configuration window [DEMO-MODE]"
@@ -515,7 +515,7 @@ Public Class Config_Queries
         End If
     End Sub
 
-    Private Sub txt_CompareCall_Clik(sender As Object, e As EventArgs) Handles txt_CompareCallSign.Click
+    Private Sub txt_CompareCallSign_Click(sender As Object, e As EventArgs) Handles txt_CompareCallSign.Click
         txt_CompareCallSign.Text = ""
     End Sub
 
@@ -835,7 +835,7 @@ Public Class Config_Queries
         SaveINI()
     End Sub
 
-    Private Sub btn_LastTWoWeeks_Click(sender As Object, e As EventArgs) Handles btn_LastTWoWeeks.Click
+    Private Sub btn_LastTWoWeeks_Click(sender As Object, e As EventArgs) Handles btn_LastTwoWeeks.Click
         ' -------------------------------
         ' are dates reloaded ? than do noting
         If sysSet.reloadDates Then Exit Sub
@@ -1028,7 +1028,7 @@ Public Class Config_Queries
         Me.Close()
     End Sub
 
-    Private Sub txt_SpottedCallSign_click(sender As Object, e As EventArgs) Handles txt_MainCallSign.Click
+    Private Sub txt_MainCallSign_Click(sender As Object, e As EventArgs) Handles txt_MainCallSign.Click
         txt_MainCallSign.Text = ""
 
     End Sub

@@ -8,7 +8,7 @@ Public Class Downloads
     Private queryURL As String
     Private resultStr As String ' with double-quotes
     Private spotsStr As String
-    Private allSPotsStr As String
+    Private allSpotsStr As String
 
     Private Sub btn_Start_Click(sender As Object, e As EventArgs) Handles btn_Start.Click
         Dres = MessageBox.Show("Click YES to start the download, click NO to abort." & vbCrLf & vbCrLf &
@@ -100,11 +100,11 @@ Public Class Downloads
         queryURL = queryURL & " ORDER BY id ASC FORMAT csv;"
         resultStr = Await RQ.runQuery2(queryURL)
         '
-        allSPotsStr = (Replace(resultStr, Chr(34), ""))
+        allSpotsStr = (Replace(resultStr, Chr(34), ""))
 
         ' Opened in append mode; WriteLine adds a line break after each half.
         Using Writer As New System.IO.StreamWriter(downloadFile, True)
-            Writer.WriteLine(allSPotsStr)
+            Writer.WriteLine(allSpotsStr)
         End Using
 
         '  get the spots for the rest of the year
@@ -118,10 +118,10 @@ Public Class Downloads
         queryURL = queryURL & " ORDER BY id ASC FORMAT csv;"
         resultStr = Await RQ.runQuery2(queryURL)
         '
-        allSPotsStr = (Replace(resultStr, Chr(34), ""))
+        allSpotsStr = (Replace(resultStr, Chr(34), ""))
 
         Using Writer As New System.IO.StreamWriter(downloadFile, True)
-            Writer.WriteLine(allSPotsStr)
+            Writer.WriteLine(allSpotsStr)
         End Using
         '
 

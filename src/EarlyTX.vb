@@ -7,7 +7,7 @@ Public Class EarlyTX
     Private reportersStr As String
     Dim earlyTXStr As String
 
-    Private Sub lst_EarlyTX_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub EarlyTX_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
 
         ' getData is Async, so the form finishes loading before the query returns.

@@ -86,7 +86,7 @@ Public Class LongTerm
         prepareGraph()
         DefineLongTermTable()
 
-        fillBandslList()
+        fillBandsList()
         cbo_HamBands.SelectedIndex = 3
 
         DTP_startDate.Value = DateAdd("m", -1, Now)
@@ -100,8 +100,8 @@ Public Class LongTerm
             cbo_CallSign.SelectedIndex = sysSet.LT_selCallSign
             cbo_HamBands.SelectedIndex = sysSet.LT_band     ' must be called before DTP
             ' Stored start dates up to 1990 are ignored and the default of one month back is kept.
-            If Year(sysSet.LT_selStartDAte) > 1990 Then
-                DTP_startDate.Value = sysSet.LT_selStartDAte
+            If Year(sysSet.LT_selStartDate) > 1990 Then
+                DTP_startDate.Value = sysSet.LT_selStartDate
             End If
         Catch ex As Exception
 
@@ -130,7 +130,7 @@ Public Class LongTerm
         LTformReady = True
     End Sub
 
-    Private Sub fillBandslList()
+    Private Sub fillBandsList()
         cbo_HamBands.Items.Add("Low Freq")
         cbo_HamBands.Items.Add("Mid Freq")
         cbo_HamBands.Items.Add("160 mtr.")
@@ -581,7 +581,7 @@ jump1:
         PPkp.Clear()
         PPssn.Clear()
         PP.Clear()
-        sysSet.LT_selStartDAte = DTP_startDate.Value
+        sysSet.LT_selStartDate = DTP_startDate.Value
         Call SaveINI()
 jump3:
     End Sub
@@ -785,7 +785,7 @@ jump5:
             ":00') AND (time <= '" + Format(DTP_endDate.Value, "yyyy-MM-dd") + " 23:59:59') " +
             "AND (distance >= '" + CStr(ud_MinKm.Value) + "')"
 
-        ' The index follows the item order in fillBandslList, e.g. index 3 "80 mtr." sends band
+        ' The index follows the item order in fillBandsList, e.g. index 3 "80 mtr." sends band
         ' '3'. An index outside 0 to 16 adds no band filter. The same table is repeated for the
         ' spot query, and both must change together.
         ssn = cbo_HamBands.SelectedIndex
@@ -927,7 +927,7 @@ jump5:
         ' (d1,0) (d1,100) (d2,120) (d3,90) (d3,0). With a single row only Case 0 runs, because
         ' Select Case takes the first match.
         For i = 0 To SSNnumbers.Rows.Count - 1
-            Dim sTime = CDate(SSNnumbers.Rows(i).Item("DAteTime")).ToOADate
+            Dim sTime = CDate(SSNnumbers.Rows(i).Item("DateTime")).ToOADate
 
             Select Case i
                 Case 0
@@ -945,7 +945,7 @@ jump5:
         PPkp.Clear()
         ' Same closing rule as the SSN curve, one point per three-hourly row.
         For i = 0 To KAnumbers.Rows.Count - 1
-            Dim sTime = CDate(KAnumbers.Rows(i).Item("DAteTime")).ToOADate
+            Dim sTime = CDate(KAnumbers.Rows(i).Item("DateTime")).ToOADate
 
             Select Case i
                 Case 0
@@ -963,7 +963,7 @@ jump5:
         For i = 0 To KAnumbers.Rows.Count - 1
 
 
-            Dim sTime = CDate(KAnumbers.Rows(i).Item("DAteTime")).ToOADate
+            Dim sTime = CDate(KAnumbers.Rows(i).Item("DateTime")).ToOADate
 
             Select Case i
                 Case 0

@@ -22,7 +22,7 @@ Module Module_Globals
         Dim myEmail As String
         Dim startDate As Date
         Dim endDate As Date
-        Dim LT_selStartDAte As Date
+        Dim LT_selStartDate As Date
         Dim BandIndex As Integer
         Dim endTimeIdx As Integer
         Dim startTimeIdx As Integer
@@ -198,7 +198,7 @@ Module Module_Globals
         If firstRun Then
             sysSet = New SystemSettings With {.MainCall = "", .CompCall = "", .MainQRA = "", .CompQRA = "", .myEmail = "",
                 .SNRmax = "n.a.", .SNRmin = "n.a.", .startTimeStr = "07:00:00", .endTimeStr = "19:00:00",
-                .startDate = #12/31/2025#, .endDate = #12/31/2025#, .LT_selStartDAte = #12/1/2025#, .BandIndex = 5,
+                .startDate = #12/31/2025#, .endDate = #12/31/2025#, .LT_selStartDate = #12/1/2025#, .BandIndex = 5,
                 .startTimeIdx = 7, .endTimeIdx = 19, .voiceIndex = 1, .txPower = 100, .dgvSNRcolor = True, .m40 = True, .m20 = True}
             FilePut(FileNumber, sysSet, 1)
         Else

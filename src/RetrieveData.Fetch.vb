@@ -10,7 +10,7 @@ Partial Public Class RetrieveData
     ''' comma-separated record. A record with too few fields, or with text that cannot be converted,
     ''' stops parsing for the whole answer.
     ''' </summary>
-    Private Async Function getAsyncDAta(requestCode As String, regexPattern As String, queryStr As String) As Task(Of String)
+    Private Async Function getAsyncData(requestCode As String, regexPattern As String, queryStr As String) As Task(Of String)
         Dim Answer As String
         Dim spotCount As Integer
         ' Each call puts a new token source in the field and passes that call's own token to the

@@ -161,56 +161,56 @@ Partial Public Class RetrieveData
         ' run. The same holds for the other Rows.Count checks below.
         If WSPR_Table_Main.Rows.Count = 0 Then
             pb_MainSpots.BackColor = Color.Red
-            QueryTask = getAsyncDAta("1", "\d\d\d\d\d\d\d\d\d\d\d(.+?)\n", wsprSpotsQStrMain)
+            QueryTask = getAsyncData("1", "\d\d\d\d\d\d\d\d\d\d\d(.+?)\n", wsprSpotsQStrMain)
         End If
 
         If sysSet.doCompare = True And WSPR_Table_Comp.Rows.Count = 0 Then
             pb_CompSpots.BackColor = Color.Red
             ' DoEvents lets the red marker paint before the next query call starts.
             Application.DoEvents()
-            QueryTask = getAsyncDAta("2", "\d\d\d\d\d\d\d\d\d\d\d(.+?)\n", wsprSpotsQStrComp)
+            QueryTask = getAsyncData("2", "\d\d\d\d\d\d\d\d\d\d\d(.+?)\n", wsprSpotsQStrComp)
         End If
 
         If Reporter_Table_Main.Rows.Count = 0 Then
             pb_MainReporters.BackColor = Color.Red
             Application.DoEvents()
-            QueryTask = getAsyncDAta("3", "^[A-Z]{2}\d{2}[a-z]{0,2}.*$", wsprRepQStrMain)
+            QueryTask = getAsyncData("3", "^[A-Z]{2}\d{2}[a-z]{0,2}.*$", wsprRepQStrMain)
         End If
 
         If sysSet.doCompare = True And Reporter_Table_Comp.Rows.Count = 0 Then
             pb_CompReporters.BackColor = Color.Red
             Application.DoEvents()
-            QueryTask = getAsyncDAta("4", "^[A-Z]{2}\d{2}[a-z]{0,2}.*$", wsprRepQStrComp)
+            QueryTask = getAsyncData("4", "^[A-Z]{2}\d{2}[a-z]{0,2}.*$", wsprRepQStrComp)
         End If
 
         If azimuth_Table_Main.Rows.Count = 0 Then
             pb_MainAzimData.BackColor = Color.Red
             Application.DoEvents()
-            QueryTask = getAsyncDAta("5", "^\s*(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?)\s*$", MainAzimSqlStr)
+            QueryTask = getAsyncData("5", "^\s*(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?)\s*$", MainAzimSqlStr)
         End If
         If sysSet.doCompare = True And azimuth_Table_Comp.Rows.Count = 0 Then
             pb_CompAzimData.BackColor = Color.Red
             Application.DoEvents()
-            QueryTask = getAsyncDAta("6", "^\s*(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?)\s*$", CompAzimSqlStr)
+            QueryTask = getAsyncData("6", "^\s*(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?),(-?\d+(?:\.\d+)?)\s*$", CompAzimSqlStr)
         End If
 
         If spotsPerSlotMain.Rows.Count = 0 Then
             pb_SpotsPerSlotMain.BackColor = Color.Red
             Application.DoEvents()
-            QueryTask = getAsyncDAta("7", "\d\d:\d\d:\d\d(.+?)\n", wsprTXSPOTSMainCall)
+            QueryTask = getAsyncData("7", "\d\d:\d\d:\d\d(.+?)\n", wsprTXSPOTSMainCall)
         End If
 
         If sysSet.doCompare = True And spotsPerSlotComp.Rows.Count = 0 Then
             pb_SpotsPerSlotComp.BackColor = Color.Red
             Application.DoEvents()
-            QueryTask = getAsyncDAta("8", "\d\d:\d\d:\d\d(.+?)\n", wsprTXSPOTSCompCall)
+            QueryTask = getAsyncData("8", "\d\d:\d\d:\d\d(.+?)\n", wsprTXSPOTSCompCall)
         End If
 
 
         If RepTbl_SortSptCnt.Rows.Count = 0 Then
             pb_MainSortSpotCount.BackColor = Color.Red
             Application.DoEvents()
-            QueryTask = getAsyncDAta("9", "[A-Z][A-Z]\d\d[a-z][a-z](.+?)\n", wsprRepQStrMainSrtCnt)
+            QueryTask = getAsyncData("9", "[A-Z][A-Z]\d\d[a-z][a-z](.+?)\n", wsprRepQStrMainSrtCnt)
         End If
 
         ' In historical mode the activity tables were already cleared and are not fetched again,
@@ -219,41 +219,41 @@ Partial Public Class RetrieveData
             Frm_WSPRextract.ActivityToolStripMenuItem.Enabled = False
         Else
             ' Each pattern captures every non-empty line of the response. The first argument is
-            ' the key passed to getAsyncDAta for each band and direction.
-            QueryTask = getAsyncDAta("10LFRX", "([^\r\n]+)", Q_LF_RX)
-            QueryTask = getAsyncDAta("10LFTX", "([^\r\n]+)", Q_LF_TX)
-            QueryTask = getAsyncDAta("10MFRX", "([^\r\n]+)", Q_MF_RX)
-            QueryTask = getAsyncDAta("10MFTX", "([^\r\n]+)", Q_MF_TX)
-            QueryTask = getAsyncDAta("1001RX", "([^\r\n]+)", Q_160m_RX)
-            QueryTask = getAsyncDAta("1001TX", "([^\r\n]+)", Q_160m_TX)
-            QueryTask = getAsyncDAta("1003RX", "([^\r\n]+)", Q_80m_RX)
-            QueryTask = getAsyncDAta("1003TX", "([^\r\n]+)", Q_80m_TX)
-            QueryTask = getAsyncDAta("1005RX", "([^\r\n]+)", Q_60m_RX)
-            QueryTask = getAsyncDAta("1005TX", "([^\r\n]+)", Q_60m_TX)
-            QueryTask = getAsyncDAta("1007RX", "([^\r\n]+)", Q_40m_RX)
-            QueryTask = getAsyncDAta("1007TX", "([^\r\n]+)", Q_40m_TX)
-            QueryTask = getAsyncDAta("1010RX", "([^\r\n]+)", Q_30m_RX)
-            QueryTask = getAsyncDAta("1010TX", "([^\r\n]+)", Q_30m_TX)
-            QueryTask = getAsyncDAta("1014RX", "([^\r\n]+)", Q_20m_RX)
-            QueryTask = getAsyncDAta("1014TX", "([^\r\n]+)", Q_20m_TX)
-            QueryTask = getAsyncDAta("1018RX", "([^\r\n]+)", Q_17m_RX)
-            QueryTask = getAsyncDAta("1018TX", "([^\r\n]+)", Q_17m_TX)
-            QueryTask = getAsyncDAta("1021RX", "([^\r\n]+)", Q_15m_RX)
-            QueryTask = getAsyncDAta("1021TX", "([^\r\n]+)", Q_15m_TX)
-            QueryTask = getAsyncDAta("1024RX", "([^\r\n]+)", Q_12m_RX)
-            QueryTask = getAsyncDAta("1024TX", "([^\r\n]+)", Q_12m_TX)
-            QueryTask = getAsyncDAta("1028RX", "([^\r\n]+)", Q_10m_RX)
-            QueryTask = getAsyncDAta("1028TX", "([^\r\n]+)", Q_10m_TX)
-            QueryTask = getAsyncDAta("1050RX", "([^\r\n]+)", Q_6m_RX)
-            QueryTask = getAsyncDAta("1050TX", "([^\r\n]+)", Q_6m_TX)
-            QueryTask = getAsyncDAta("1070RX", "([^\r\n]+)", Q_4m_RX)
-            QueryTask = getAsyncDAta("1070TX", "([^\r\n]+)", Q_4m_TX)
-            QueryTask = getAsyncDAta("1144RX", "([^\r\n]+)", Q_2m_RX)
-            QueryTask = getAsyncDAta("1144TX", "([^\r\n]+)", Q_2m_TX)
-            QueryTask = getAsyncDAta("1432RX", "([^\r\n]+)", Q_70cm_RX)
-            QueryTask = getAsyncDAta("1432TX", "([^\r\n]+)", Q_70cm_TX)
-            QueryTask = getAsyncDAta("1296RX", "([^\r\n]+)", Q_23cm_RX)
-            QueryTask = getAsyncDAta("1296TX", "([^\r\n]+)", Q_23cm_TX)
+            ' the key passed to getAsyncData for each band and direction.
+            QueryTask = getAsyncData("10LFRX", "([^\r\n]+)", Q_LF_RX)
+            QueryTask = getAsyncData("10LFTX", "([^\r\n]+)", Q_LF_TX)
+            QueryTask = getAsyncData("10MFRX", "([^\r\n]+)", Q_MF_RX)
+            QueryTask = getAsyncData("10MFTX", "([^\r\n]+)", Q_MF_TX)
+            QueryTask = getAsyncData("1001RX", "([^\r\n]+)", Q_160m_RX)
+            QueryTask = getAsyncData("1001TX", "([^\r\n]+)", Q_160m_TX)
+            QueryTask = getAsyncData("1003RX", "([^\r\n]+)", Q_80m_RX)
+            QueryTask = getAsyncData("1003TX", "([^\r\n]+)", Q_80m_TX)
+            QueryTask = getAsyncData("1005RX", "([^\r\n]+)", Q_60m_RX)
+            QueryTask = getAsyncData("1005TX", "([^\r\n]+)", Q_60m_TX)
+            QueryTask = getAsyncData("1007RX", "([^\r\n]+)", Q_40m_RX)
+            QueryTask = getAsyncData("1007TX", "([^\r\n]+)", Q_40m_TX)
+            QueryTask = getAsyncData("1010RX", "([^\r\n]+)", Q_30m_RX)
+            QueryTask = getAsyncData("1010TX", "([^\r\n]+)", Q_30m_TX)
+            QueryTask = getAsyncData("1014RX", "([^\r\n]+)", Q_20m_RX)
+            QueryTask = getAsyncData("1014TX", "([^\r\n]+)", Q_20m_TX)
+            QueryTask = getAsyncData("1018RX", "([^\r\n]+)", Q_17m_RX)
+            QueryTask = getAsyncData("1018TX", "([^\r\n]+)", Q_17m_TX)
+            QueryTask = getAsyncData("1021RX", "([^\r\n]+)", Q_15m_RX)
+            QueryTask = getAsyncData("1021TX", "([^\r\n]+)", Q_15m_TX)
+            QueryTask = getAsyncData("1024RX", "([^\r\n]+)", Q_12m_RX)
+            QueryTask = getAsyncData("1024TX", "([^\r\n]+)", Q_12m_TX)
+            QueryTask = getAsyncData("1028RX", "([^\r\n]+)", Q_10m_RX)
+            QueryTask = getAsyncData("1028TX", "([^\r\n]+)", Q_10m_TX)
+            QueryTask = getAsyncData("1050RX", "([^\r\n]+)", Q_6m_RX)
+            QueryTask = getAsyncData("1050TX", "([^\r\n]+)", Q_6m_TX)
+            QueryTask = getAsyncData("1070RX", "([^\r\n]+)", Q_4m_RX)
+            QueryTask = getAsyncData("1070TX", "([^\r\n]+)", Q_4m_TX)
+            QueryTask = getAsyncData("1144RX", "([^\r\n]+)", Q_2m_RX)
+            QueryTask = getAsyncData("1144TX", "([^\r\n]+)", Q_2m_TX)
+            QueryTask = getAsyncData("1432RX", "([^\r\n]+)", Q_70cm_RX)
+            QueryTask = getAsyncData("1432TX", "([^\r\n]+)", Q_70cm_TX)
+            QueryTask = getAsyncData("1296RX", "([^\r\n]+)", Q_23cm_RX)
+            QueryTask = getAsyncData("1296TX", "([^\r\n]+)", Q_23cm_TX)
         End If
 
         Debug.Print("btn_RUN procedure fired all queries")

@@ -57,7 +57,7 @@ Partial Class WSPR_Activity
         Me.lbl_160m = New System.Windows.Forms.Label()
         Me.lbl_80m = New System.Windows.Forms.Label()
         Me.lbl_60m = New System.Windows.Forms.Label()
-        Me.LBL_30m = New System.Windows.Forms.Label()
+        Me.lbl_30m = New System.Windows.Forms.Label()
         Me.lbl_20m = New System.Windows.Forms.Label()
         Me.lbl_17m = New System.Windows.Forms.Label()
         Me.lbl_15m = New System.Windows.Forms.Label()
@@ -404,16 +404,16 @@ Partial Class WSPR_Activity
         Me.lbl_60m.Text = "60m"
         Me.lbl_60m.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'LBL_30m
+        'lbl_30m
         '
-        Me.LBL_30m.AutoSize = True
-        Me.LBL_30m.Font = New System.Drawing.Font("Cascadia Mono", 10.0!)
-        Me.LBL_30m.Location = New System.Drawing.Point(455, 226)
-        Me.LBL_30m.Name = "LBL_30m"
-        Me.LBL_30m.Size = New System.Drawing.Size(32, 18)
-        Me.LBL_30m.TabIndex = 60
-        Me.LBL_30m.Text = "30m"
-        Me.LBL_30m.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.lbl_30m.AutoSize = True
+        Me.lbl_30m.Font = New System.Drawing.Font("Cascadia Mono", 10.0!)
+        Me.lbl_30m.Location = New System.Drawing.Point(455, 226)
+        Me.lbl_30m.Name = "lbl_30m"
+        Me.lbl_30m.Size = New System.Drawing.Size(32, 18)
+        Me.lbl_30m.TabIndex = 60
+        Me.lbl_30m.Text = "30m"
+        Me.lbl_30m.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'lbl_20m
         '
@@ -528,7 +528,7 @@ Partial Class WSPR_Activity
         Me.Controls.Add(Me.lbl_15m)
         Me.Controls.Add(Me.lbl_17m)
         Me.Controls.Add(Me.lbl_20m)
-        Me.Controls.Add(Me.LBL_30m)
+        Me.Controls.Add(Me.lbl_30m)
         Me.Controls.Add(Me.lbl_60m)
         Me.Controls.Add(Me.lbl_80m)
         Me.Controls.Add(Me.lbl_160m)
@@ -618,7 +618,7 @@ Partial Class WSPR_Activity
     Friend WithEvents lbl_160m As Label
     Friend WithEvents lbl_80m As Label
     Friend WithEvents lbl_60m As Label
-    Friend WithEvents LBL_30m As Label
+    Friend WithEvents lbl_30m As Label
     Friend WithEvents lbl_20m As Label
     Friend WithEvents lbl_17m As Label
     Friend WithEvents lbl_15m As Label

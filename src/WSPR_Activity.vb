@@ -132,7 +132,7 @@ Public Class WSPR_Activity
             dr = Tbl_Activity_30m_RX.Rows.Item(i)
             plotLonLat(pb_30m, CType(dr.Item("Lon"), Single), CType(dr.Item("Lat"), Single), "RX")
         Next
-        LBL_30m.Text = "30m" + vbCrLf + Tbl_Activity_30m_RX.Rows.Count.ToString
+        lbl_30m.Text = "30m" + vbCrLf + Tbl_Activity_30m_RX.Rows.Count.ToString
 
         For i = 0 To Tbl_Activity_20m_RX.Rows.Count - 1
             dr = Tbl_Activity_20m_RX.Rows.Item(i)
@@ -240,7 +240,7 @@ Public Class WSPR_Activity
             dr = Tbl_Activity_30m_TX.Rows.Item(i)
             plotLonLat(pb_30m, CType(dr.Item("Lon"), Single), CType(dr.Item("Lat"), Single), "TX")
         Next
-        LBL_30m.Text = "30m" + vbCrLf + Tbl_Activity_30m_TX.Rows.Count.ToString
+        lbl_30m.Text = "30m" + vbCrLf + Tbl_Activity_30m_TX.Rows.Count.ToString
 
         For i = 0 To Tbl_Activity_20m_TX.Rows.Count - 1
             dr = Tbl_Activity_20m_TX.Rows.Item(i)
@@ -308,9 +308,7 @@ Public Class WSPR_Activity
     ''' 0..height. On a 350x175 box, lon 0, lat 0 gives x = 180/360*350 = 175 and y = 175 -
     ''' 90/180*175 = 87.5, which CInt rounds to 88.
     ''' </summary>
-    Private Sub plotLonLat(ByVal Map As PictureBox, ByVal Lontitude As Single, ByVal Lattitude As Single, ByVal PlotType As String)
-        Dim lon As Single = Lontitude
-        Dim lat As Single = Lattitude
+    Private Sub plotLonLat(ByVal Map As PictureBox, ByVal lon As Single, ByVal lat As Single, ByVal PlotType As String)
         Dim x As Integer = CInt((lon + 180.0F) / 360.0F * Map.Size.Width)
         ' The y axis is flipped because screen y grows downward while latitude grows northward.
         Dim y As Integer = CInt(Map.Size.Height - ((lat + 90.0F) / 180.0F * Map.Size.Height))

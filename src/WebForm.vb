@@ -2,7 +2,7 @@ Imports Microsoft.Web.WebView2.Core
 
 Public Class WebForm
 
-    Private Sub WebRequest_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub WebForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Debug.Print("WebBrowser_StartRequest")
         WebView21.Dock = DockStyle.Fill
 

@@ -52,7 +52,7 @@ Public Class AnalysisTests
                 LoadINI()
             End Sub)
         Assert.Equal({5, 0, 1}, {sysSet.LT_band, sysSet.LT_selCallSign, sysSet.LT_selSunData})
-        Assert.Equal(#12/1/2025#, sysSet.LT_selStartDAte.Date)
+        Assert.Equal(#12/1/2025#, sysSet.LT_selStartDate.Date)
     End Sub
 
     <Fact>
