@@ -190,10 +190,9 @@ Public Class Class_WSPR_Calculations
         Dim delta As Double = deltaRad      ' already radians
         Dim Hrad As Double = Deg2Rad(H)
 
-        ' Despite its name, sinH is the sine of the geometric elevation, not of the hour angle.
-        Dim sinH As Double = Math.Sin(phi) * Math.Sin(delta) +
+        Dim sinElevationGeom As Double = Math.Sin(phi) * Math.Sin(delta) +
                              Math.Cos(phi) * Math.Cos(delta) * Math.Cos(Hrad)
-        Dim elevationGeom As Double = Rad2Deg(Math.Asin(sinH))    ' °, −90 … +90
+        Dim elevationGeom As Double = Rad2Deg(Math.Asin(sinElevationGeom))    ' °, −90 … +90
 
         ' ------------------------------------------------------------------ 7.
         ' Atmospheric refraction (Bennett-20, accurate 0…90°)

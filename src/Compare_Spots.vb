@@ -115,12 +115,12 @@ Public Class Compare_Spots
         ' The first row of each table not yet shown, -1 once all are.
         Dim mainNext As Integer = 0
         Dim compNext As Integer = 0
-        Dim nSpotsQRAWhite As Integer = 0
-        Dim nSpotsQRANotWhite As Integer = 0
-        Dim nSpotsQRAWhiteComp As Integer = 0
+        Dim nSpotsMainOnly As Integer = 0
+        Dim nSpotsPaired As Integer = 0
+        Dim nSpotsCompOnly As Integer = 0
 
         Dim nSpotsMainCum As Integer = 0
-        Dim nSpotsMainCumW As Integer = 0
+        Dim nSpotsPairedCum As Integer = 0
         Dim nSpotsCompCum As Integer = 0
 
         ShortTermCompare.Rows.Clear()   'remove all rows
@@ -166,7 +166,7 @@ Public Class Compare_Spots
                     For col = 6 To 9
                         DGV_TX_Spots.Rows(spot - 1).Cells(col).Style.BackColor = Color.LightSkyBlue
                     Next col
-                    nSpotsQRAWhite = nSpotsQRAWhite + 1
+                    nSpotsMainOnly = nSpotsMainOnly + 1
                     nSpotsMainCum = nSpotsMainCum + 1
 
                 End If
@@ -204,8 +204,8 @@ Public Class Compare_Spots
                     For col = 6 To 9
                         DGV_TX_Spots.Rows(spot - 1).Cells(col).Style.BackColor = Color.LightSalmon
                     Next col
-                    nSpotsQRANotWhite = nSpotsQRANotWhite + 1
-                    nSpotsMainCumW = nSpotsMainCumW + 1
+                    nSpotsPaired = nSpotsPaired + 1
+                    nSpotsPairedCum = nSpotsPairedCum + 1
                 End If
                 If iMain = WSPRComp_Table_Main.Rows.Count - 1 Then Exit Do
                 iMain = iMain + 1
@@ -245,7 +245,7 @@ Public Class Compare_Spots
                     For col = 6 To 9
                         DGV_TX_Spots.Rows(spot - 1).Cells(col).Style.BackColor = Color.LightSkyBlue
                     Next col
-                    nSpotsQRAWhiteComp = nSpotsQRAWhiteComp + 1
+                    nSpotsCompOnly = nSpotsCompOnly + 1
                     nSpotsCompCum = nSpotsCompCum + 1
                 End If
                 If iComp = WSPRComp_Table_Comp.Rows.Count - 1 Then Exit Do
@@ -271,18 +271,18 @@ Public Class Compare_Spots
 
             dr = ShortTermCompare.NewRow
             dr("Time") = ""
-            dr(MainCall) = "^ " & (nSpotsQRAWhite + nSpotsQRANotWhite).ToString & " spots ^"
+            dr(MainCall) = "^ " & (nSpotsMainOnly + nSpotsPaired).ToString & " spots ^"
             dr("SNR-1") = ""
             ' A paired report counts for both stations, so each side's total is its own unpaired
-            ' spots plus nSpotsQRANotWhite. The arrows point to the larger side and "< < > >"
+            ' spots plus nSpotsPaired. The arrows point to the larger side and "< < > >"
             ' marks a tie. For example, 3 main-only, 2 paired and 1 comp-only gives 5 against 3
             ' and "< < < <".
-            If nSpotsQRAWhite + nSpotsQRANotWhite > nSpotsQRAWhiteComp + nSpotsQRANotWhite Then dr("QRA") = "< < < <"
-            If nSpotsQRAWhite + nSpotsQRANotWhite = nSpotsQRAWhiteComp + nSpotsQRANotWhite Then dr("QRA") = "< < > >"
-            If nSpotsQRAWhite + nSpotsQRANotWhite < nSpotsQRAWhiteComp + nSpotsQRANotWhite Then dr("QRA") = "> > > >"
+            If nSpotsMainOnly + nSpotsPaired > nSpotsCompOnly + nSpotsPaired Then dr("QRA") = "< < < <"
+            If nSpotsMainOnly + nSpotsPaired = nSpotsCompOnly + nSpotsPaired Then dr("QRA") = "< < > >"
+            If nSpotsMainOnly + nSpotsPaired < nSpotsCompOnly + nSpotsPaired Then dr("QRA") = "> > > >"
             dr("Head-1") = ""
             dr("Dis-1") = ""
-            dr(CompCall) = "^ " & (nSpotsQRAWhiteComp + nSpotsQRANotWhite).ToString & " spots ^"
+            dr(CompCall) = "^ " & (nSpotsCompOnly + nSpotsPaired).ToString & " spots ^"
             dr("SNR-2") = ""
             dr("Head-2") = ""
             dr("Dis-2") = ""
@@ -297,9 +297,9 @@ Public Class Compare_Spots
 
             ' Only the per-slot counters are cleared here. The cumulative counters keep counting
             ' across all slots.
-            nSpotsQRAWhite = 0
-            nSpotsQRANotWhite = 0
-            nSpotsQRAWhiteComp = 0
+            nSpotsMainOnly = 0
+            nSpotsPaired = 0
+            nSpotsCompOnly = 0
 
         Loop Until mainNext = -1 And compNext = -1
         DGV_TX_Spots.Refresh()
@@ -323,19 +323,19 @@ Public Class Compare_Spots
 
         dr = ShortTermCompare.NewRow
         dr("Time") = ""
-        dr(MainCall) = (nSpotsMainCum + nSpotsMainCumW).ToString & " spots"
+        dr(MainCall) = (nSpotsMainCum + nSpotsPairedCum).ToString & " spots"
         dr("SNR-1") = "cumulative"
         dr("Head-1") = ""
         dr("Dis-1") = ""
-        dr(CompCall) = (nSpotsCompCum + nSpotsMainCumW).ToString & " spots"
+        dr(CompCall) = (nSpotsCompCum + nSpotsPairedCum).ToString & " spots"
         dr("SNR-2") = "cumulative"
         dr("Head-2") = ""
         dr("Dis-2") = ""
         ' These cumulative totals are built the same way as the per-slot ones, and the counters
         ' are never reset between slots.
-        If nSpotsMainCum + nSpotsMainCumW > nSpotsCompCum + nSpotsMainCumW Then dr("QRA") = "< < < <"
-        If nSpotsMainCum + nSpotsMainCumW = nSpotsCompCum + nSpotsMainCumW Then dr("QRA") = "< < > >"
-        If nSpotsMainCum + nSpotsMainCumW < nSpotsCompCum + nSpotsMainCumW Then dr("QRA") = "> > > >"
+        If nSpotsMainCum + nSpotsPairedCum > nSpotsCompCum + nSpotsPairedCum Then dr("QRA") = "< < < <"
+        If nSpotsMainCum + nSpotsPairedCum = nSpotsCompCum + nSpotsPairedCum Then dr("QRA") = "< < > >"
+        If nSpotsMainCum + nSpotsPairedCum < nSpotsCompCum + nSpotsPairedCum Then dr("QRA") = "> > > >"
         ShortTermCompare.Rows.Add(dr)
         spot = spot + 1
         For col = 0 To 9

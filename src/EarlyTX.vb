@@ -4,7 +4,7 @@ Public Class EarlyTX
     Private RQ As New Class_Run_WSPR_Queries
 
     Private resultStr As String
-    Private reportersStr As String
+    Private txCallsStr As String
     Dim earlyTXStr As String
 
     Private Sub EarlyTX_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -30,8 +30,8 @@ Public Class EarlyTX
         resultStr = Await RQ.runQuery(queryURL)
         '
 
-        reportersStr = (Replace(resultStr, Chr(34), ""))
-        lst_ET.Items.AddRange(reportersStr.Split(New String() {vbLf}, StringSplitOptions.RemoveEmptyEntries))
+        txCallsStr = (Replace(resultStr, Chr(34), ""))
+        lst_ET.Items.AddRange(txCallsStr.Split(New String() {vbLf}, StringSplitOptions.RemoveEmptyEntries))
         '
     End Sub
 End Class

@@ -152,10 +152,10 @@ Public Class LongTerm
 
 
     ''' <summary>
-    ''' Scans every row of longTermTable for the reporter c. The match is exact and case-sensitive,
+    ''' Scans every row of longTermTable for the given reporter. The match is exact and case-sensitive,
     ''' and the result is empty when nothing matches.
     ''' </summary>
-    Public Function GetCheckedRowsNR(c As String) As PointPairList
+    Public Function GetCheckedRowsNR(reporter As String) As PointPairList
         Dim P As New PointPairList
         Dim dr As DataRow
 
@@ -166,7 +166,7 @@ Public Class LongTerm
 
         For i = 0 To longTermTable.Rows.Count - 1
             dr = longTermTable.Rows(i)
-            If dr.Item("Reporter") = c Then
+            If dr.Item("Reporter") = reporter Then
                 timeStr = dr.Item("Date") & " " & dr.Item("time")
                 spotTime = DateTime.Parse(timeStr, cultureInfo)
                 spotTimeOADate = spotTime.ToOADate
@@ -538,9 +538,9 @@ jump1:
         Dim apDataList As New List(Of ApRecord)
 
         Dim webclient As New WebClient()
-        Dim sunspotData As String = webclient.DownloadString(GFZ_KA_URL)
+        Dim apData As String = webclient.DownloadString(GFZ_KA_URL)
 
-        Dim lines As String() = sunspotData.Split(New String() {vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Dim lines As String() = apData.Split(New String() {vbLf}, StringSplitOptions.RemoveEmptyEntries)
 
         For Each line As String In lines
             ' Lines shorter than 58 characters cannot hold the Ap field and are skipped.
@@ -670,15 +670,15 @@ jump5:
         ' Download historic data up to the start of the new data set.
         'Then query for the most recent SSN numbers after that date. (Max 30 days.)
 
-        Dim g As List(Of SunspotRecord)
-        g = New List(Of SunspotRecord)
+        Dim sunspotList As List(Of SunspotRecord)
+        sunspotList = New List(Of SunspotRecord)
         ' Download the historic data
-        g.AddRange(GetHistoricSunspots(startTime, endTime))
+        sunspotList.AddRange(GetHistoricSunspots(startTime, endTime))
 
         Dim lastHistoricSunspotDate As DateTime
 
-        If g.Count > 0 Then
-            lastHistoricSunspotDate = g.Max(Function(s) s.DateUTC)
+        If sunspotList.Count > 0 Then
+            lastHistoricSunspotDate = sunspotList.Max(Function(s) s.DateUTC)
         Else
             ' With no historic rows, any SWPC entry later than one day before startTime is
             ' accepted.
@@ -702,7 +702,7 @@ jump5:
                     SSNnumbers.Rows.Add(SSNrecord)
 
 
-                    g.Add(New SunspotRecord With {
+                    sunspotList.Add(New SunspotRecord With {
                     .DateUTC = dateUTC,
                     .SSN = sunspot.SSN,
                     .SmoothedSSN = 0 ' Set smoothed SSN to 0 as it is not provided in this data source
@@ -710,7 +710,7 @@ jump5:
                 End If
             Next
         End Using
-        Return g.OrderBy(Function(s) s.DateUTC).ToList()
+        Return sunspotList.OrderBy(Function(s) s.DateUTC).ToList()
     End Function
 
     ''' <summary>
@@ -724,16 +724,14 @@ jump5:
         SunSpotDataList = Await GetSunspotsAsync(startTime, endTime)
         Debug.Print(SSNnumbers.Rows.Count.ToString)
 
-        Dim KpApDataList = New List(Of KpRecord)()
-
-        KpApDataList = GetKpAp(startTime, endTime)
+        GetKpAp(startTime, endTime)
 
     End Function
     ''' <summary>
     ''' Draws one scatter curve per reporter line in reportersStr. longTermTable and pattern must be
     ''' set before this runs.
     ''' </summary>
-    Private Sub bg()
+    Private Sub plotReporterCurves()
         For Each reporterMatch As Match In Regex.Matches(reportersStr, pattern, RegexOptions.Multiline)
             spotLine = reporterMatch.Value
             spotLine = spotLine.TrimEnd(vbCrLf.ToCharArray)
@@ -767,8 +765,6 @@ jump5:
         Dim queryStr As String
         Dim callSign As String
 
-        Dim ssn As Integer
-
         btn_Refresh.BackColor = Color.Red
         btn_Refresh.ForeColor = Color.Yellow
         btn_Refresh.Text = "Working"
@@ -788,9 +784,7 @@ jump5:
         ' The index follows the item order in fillBandsList, e.g. index 3 "80 mtr." sends band
         ' '3'. An index outside 0 to 16 adds no band filter. The same table is repeated for the
         ' spot query, and both must change together.
-        ssn = cbo_HamBands.SelectedIndex
-
-        Select Case ssn
+        Select Case cbo_HamBands.SelectedIndex
             Case 0
                 queryStr = queryStr + " AND (band='-1')"
             Case 1
@@ -913,7 +907,7 @@ jump5:
         pattern = "(.+?)[\r\n]"
         i = 0
 
-        bg()
+        plotReporterCurves()
         Await spaceWeather
 
         ' Start with calculating the Sunspots numbers

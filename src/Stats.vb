@@ -9,7 +9,7 @@ Public Class Stats
     Dim stats_SNR_Main, stats_SNR_Comp As String
     Dim stats_DBM_Main, stats_DBM_Comp As String
     Dim stats_BESTDX_Main, stats_BESTDX_Comp As String
-    Dim bh As New DataTable
+    Dim statsTable As New DataTable
     Dim Col As DataColumn
     Dim queryURL, Type, CallSign, QRA, resultStr As String
     Dim resultInt As Integer
@@ -22,10 +22,10 @@ Public Class Stats
         ' also shown in the title.
         Frequency = WC.bandIdxToFreq(BandIdx)
         lbl_Title.Text = "Statistics overview current day from 00:00 to 23:59 on " & Frequency.ToString & " MHz"
-        ' Columns must exist before binding. bh is built once here, and later refreshes only clear
+        ' Columns must exist before binding. statsTable is built once here, and later refreshes only clear
         ' its rows.
         CreateLocalDataTable()
-        DGV.DataSource = bh
+        DGV.DataSource = statsTable
         F_init()
     End Sub
 
@@ -45,70 +45,70 @@ Public Class Stats
         Col.ColumnName = "CallSign"
         Col.ReadOnly = False
         Col.Unique = False
-        bh.Columns.Add(Col)
+        statsTable.Columns.Add(Col)
 
         Col = New DataColumn
         Col.DataType = System.Type.GetType("System.String")
         Col.ColumnName = "Main-Comp"
         Col.ReadOnly = False
         Col.Unique = False
-        bh.Columns.Add(Col)
+        statsTable.Columns.Add(Col)
 
         Col = New DataColumn
         Col.DataType = System.Type.GetType("System.String")
         Col.ColumnName = "QRA"
         Col.ReadOnly = False
         Col.Unique = False
-        bh.Columns.Add(Col)
+        statsTable.Columns.Add(Col)
 
         Col = New DataColumn
         Col.DataType = System.Type.GetType("System.String")
         Col.ColumnName = "TX-dBm"
         Col.ReadOnly = False
         Col.Unique = False
-        bh.Columns.Add(Col)
+        statsTable.Columns.Add(Col)
 
         Col = New DataColumn
         Col.DataType = System.Type.GetType("System.String")
         Col.ColumnName = "N-Spots"
         Col.ReadOnly = False
         Col.Unique = False
-        bh.Columns.Add(Col)
+        statsTable.Columns.Add(Col)
 
         Col = New DataColumn
         Col.DataType = System.Type.GetType("System.String")
         Col.ColumnName = "N-Reporters"
         Col.ReadOnly = False
         Col.Unique = False
-        bh.Columns.Add(Col)
+        statsTable.Columns.Add(Col)
 
         Col = New DataColumn
         Col.DataType = System.Type.GetType("System.String")
         Col.ColumnName = "SNR-max"
         Col.ReadOnly = False
         Col.Unique = False
-        bh.Columns.Add(Col)
+        statsTable.Columns.Add(Col)
 
         Col = New DataColumn
         Col.DataType = System.Type.GetType("System.String")
         Col.ColumnName = "KMmax"
         Col.ReadOnly = False
         Col.Unique = False
-        bh.Columns.Add(Col)
+        statsTable.Columns.Add(Col)
 
         Col = New DataColumn
         Col.DataType = System.Type.GetType("System.String")
         Col.ColumnName = "@Azimuth"
         Col.ReadOnly = False
         Col.Unique = False
-        bh.Columns.Add(Col)
+        statsTable.Columns.Add(Col)
 
         Col = New DataColumn
         Col.DataType = System.Type.GetType("System.String")
         Col.ColumnName = "BestDX"
         Col.ReadOnly = False
         Col.Unique = False
-        bh.Columns.Add(Col)
+        statsTable.Columns.Add(Col)
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click
@@ -139,7 +139,7 @@ Public Class Stats
     Private Async Function F_init() As Task(Of String)
         ' Clearing first keeps the Main row at index 0 and the Comp row at index 1, which the
         ' colouring below relies on.
-        bh.Clear()
+        statsTable.Clear()
         DGV.Refresh()
         pb_Timer.Maximum = 360
         ' The bar is reset to 360 before RefreshData enables Timer_PB. The countdown therefore
@@ -153,7 +153,7 @@ Public Class Stats
     ''' Same as F_init except that the countdown bar is left as it is.
     ''' </summary>
     Private Async Sub S_init()
-        bh.Clear()
+        statsTable.Clear()
         DGV.Refresh()
         lastUpdate = Await RefreshData
     End Sub
@@ -305,7 +305,7 @@ Public Class Stats
         End If
 
         ' The Main row is always added first, so it is grid row 0.
-        stats_DR = bh.NewRow
+        stats_DR = statsTable.NewRow
         stats_DR.Item("BestDX") = stats_BESTDX_Main
         stats_DR.Item("CallSign") = MainCall
         stats_DR.Item("Main-Comp") = "Main"
@@ -316,7 +316,7 @@ Public Class Stats
         stats_DR.Item("SNR-max") = stats_SNR_Main
         stats_DR.Item("KMmax") = stats_MaxDist_Main
         stats_DR.Item("@Azimuth") = stats_Azim_Main
-        bh.Rows.Add(stats_DR)
+        statsTable.Rows.Add(stats_DR)
         ' The call-sign cell turns red on yellow when the call had no spots, and green when it
         ' had.
         If stats_DBM_Main = "- - -" Then
@@ -431,7 +431,7 @@ Public Class Stats
                 End If
             End If
 
-            stats_DR = bh.NewRow
+            stats_DR = statsTable.NewRow
             stats_DR.Item("BestDX") = stats_BESTDX_Comp
             stats_DR.Item("CallSign") = CompCall
             stats_DR.Item("Main-Comp") = "Comp"
@@ -442,9 +442,9 @@ Public Class Stats
             stats_DR.Item("SNR-max") = stats_SNR_Comp
             stats_DR.Item("KMmax") = stats_MaxDist_Comp
             stats_DR.Item("@Azimuth") = stats_Azim_Comp
-            bh.Rows.Add(stats_DR)
+            statsTable.Rows.Add(stats_DR)
             If stats_DBM_Comp = "- - -" Then
-                ' Row 1 is the Comp row because bh was cleared and the Main row was added before
+                ' Row 1 is the Comp row because statsTable was cleared and the Main row was added before
                 ' it.
                 DGV.Rows.Item(1).Cells.Item(0).Style.BackColor = Color.Red
                 DGV.Rows.Item(1).Cells.Item(0).Style.ForeColor = Color.Yellow
