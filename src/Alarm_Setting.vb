@@ -904,14 +904,13 @@ checkReporterAgain:
 
                            Dim LocalVoice As New SpVoice()
                            Dim Voices2 As ISpeechObjectTokens
-                           Dim speechText As String = T
                            Voices2 = LocalVoice.GetVoices
                            LocalVoice.Voice = Voices2.Item(sysSet.voiceIndex)
                            ' The rate comes from the up-down control, limited to -2 to 2 by its
                            ' designer settings.
                            LocalVoice.Rate = speechRate
                            LocalVoice.Volume = 100
-                           LocalVoice.Speak(speechText, SpeechVoiceSpeakFlags.SVSFlagsAsync)
+                           LocalVoice.Speak(T, SpeechVoiceSpeakFlags.SVSFlagsAsync)
                            ' An asynchronous Speak followed by an unlimited wait means the task
                            ' completes only when the speech has finished.
                            LocalVoice.WaitUntilDone(-1)

@@ -22,14 +22,12 @@ Public Class Class_Run_WSPR_Queries
 
 
     Public Async Function runQuery(url As String) As Task(Of String)
-        Dim result As String
         Debug.Print(url)
         Using httpClient As New HttpClient()
             ' GetStringAsync throws HttpRequestException on a non-success status instead of
             ' returning the body.
-            result = Await httpClient.GetStringAsync(url)
+            Return Await httpClient.GetStringAsync(url)
         End Using
-        Return result
     End Function
 
     Public Async Function getLastSpotTimeQuery(url As String) As Task(Of String)

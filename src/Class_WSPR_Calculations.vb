@@ -208,9 +208,8 @@ Public Class Class_WSPR_Calculations
             refraction = 0.0
         End If
 
-        ' elevationApp = elevationGeom + refraction
-        Dim elevationApp = elevationGeom + refraction
-        Return elevationApp
+        ' apparent elevation = geometric elevation + refraction
+        Return elevationGeom + refraction
 
     End Function
 
@@ -229,8 +228,7 @@ Public Class Class_WSPR_Calculations
         Dim B As Integer = 2 - A + Math.Floor(A / 4.0)
         ' For the J2000.0 instant (year 1999, month 13, day fraction 1.5), A is 19 and B is -13,
         ' so 2452653 + 428 + 1.5 - 13 - 1524.5 = 2451545.0.
-        Dim JD As Double = Math.Floor(365.25 * (year + 4716)) + Math.Floor(30.6001 * (month + 1)) + dayFrac + B - 1524.5
-        Return JD
+        Return Math.Floor(365.25 * (year + 4716)) + Math.Floor(30.6001 * (month + 1)) + dayFrac + B - 1524.5
     End Function
 
     Private Function Deg2Rad(d As Double) As Double
@@ -312,17 +310,13 @@ Public Class Class_WSPR_Calculations
     ''' DateTime.Parse throws FormatException when the text does not fit cultureInfo.
     ''' </summary>
     Public Function calculateFromTime(TimeStr As String) As DateTime
-        Dim result As DateTime = DateTime.Parse(TimeStr, cultureInfo)
-
-        Return result
+        Return DateTime.Parse(TimeStr, cultureInfo)
 
 
     End Function
 
     Public Function calculateToTime(TimeStr As String) As DateTime
-        Dim result As DateTime = DateTime.Parse(TimeStr, cultureInfo)
-
-        Return result
+        Return DateTime.Parse(TimeStr, cultureInfo)
 
 
     End Function
@@ -359,7 +353,7 @@ Public Class Class_WSPR_Calculations
 
         ' Zeichnen der konzentrischen Kreise
         For i As Integer = 0 To circles
-            Dim circleRadius As Single = radius * (CDbl(i) / CDbl(circles))
+            Dim circleRadius As Single = radius * (i / circles)
             g.DrawEllipse(grayPen, center.X - circleRadius, center.Y - circleRadius, 2 * circleRadius, 2 * circleRadius)
 
             ' Wert der Kreise (nur ab i = 3)

@@ -128,9 +128,7 @@ Public Class MapTransform
                     ' centre, so this branch runs only for odd sizes.
                     If rho < 0.000000001 Then
                         ' Exactly at center
-                        Dim clat = centerLat
-                        Dim clon = centerLon
-                        WriteDstPixel(dstBytes, dstStride, x, y, SampleBilinear(srcBytes, srcStride, src.Width, src.Height, clat, clon))
+                        WriteDstPixel(dstBytes, dstStride, x, y, SampleBilinear(srcBytes, srcStride, src.Width, src.Height, centerLat, centerLon))
                     Else
                         Dim c = rho / R
                         Dim sinc = Math.Sin(c)

@@ -20,7 +20,7 @@ Partial Public Class RetrieveData
         Answer = ""
         spotCount = 0
         ' Debug.Print is compiled only into debug builds.
-        Debug.Print(requestCode.ToString & vbTab & "Request : " & vbTab & queryStr)
+        Debug.Print(requestCode & vbTab & "Request : " & vbTab & queryStr)
         Try
             ' When this method runs from the UI thread, the code after the await resumes on that
             ' thread. The control updates below depend on that.

@@ -21,13 +21,10 @@ Public Class Splash
 
     Private Sub printTxt(ByVal T As String)
         Dim g As Graphics
-        Dim Z As String
         Dim F As Font
         Dim B As SolidBrush
         Dim sf As StringFormat
         Dim R As Rectangle
-
-        Z = T
 
         g = pb_WSPR.CreateGraphics
         F = New Font("ARIAL", 19, FontStyle.Regular)
@@ -38,7 +35,7 @@ Public Class Splash
         ' Centres the text in the top part only. With a height of 731, 731 / 1.3 ≈ 562 px, which
         ' leaves the lower part of the image clear.
         R = New Rectangle(0, 0, pb_WSPR.Width, pb_WSPR.Height / 1.3)
-        g.DrawString(Z, F, B, R, sf)
+        g.DrawString(T, F, B, R, sf)
         F.Dispose()
         B.Dispose()
         sf.Dispose()

@@ -127,7 +127,7 @@ Public Class Stats
         ' 360 ticks of 1000 ms is 6 minutes. At zero the bar refills and a refresh starts,
         ' matching the "every 6 minutes" label.
         If pb_Timer.Value = 0 Then
-            pb_Timer.Value = 360
+            pb_Timer.Value = pb_Timer.Maximum
             F_init()
         End If
     End Sub
@@ -159,8 +159,7 @@ Public Class Stats
     End Sub
 
     Private Async Sub btn_Refresh_Click(sender As Object, e As EventArgs) Handles btn_Refresh.Click
-        Dim Res As String
-        Res = Await F_init()
+        Await F_init()
     End Sub
 
     Private Function SqlText(ByVal value As String) As String
@@ -179,9 +178,6 @@ Public Class Stats
         Dim stats_ArrayString() As String
         Dim recordsCount As Integer
         Dim stats_DR As DataRow
-        Dim inputDGV_col As Integer
-        Dim inputDGV_rows As Integer
-        Dim counts As Integer
 
         Timer_Update.Interval = 360000
         Timer_PB.Enabled = True
@@ -223,7 +219,7 @@ Public Class Stats
                 ' Without the filter the raw CSV text is shown as returned.
                 stats_Nspots_Main = resultStr
             End If
-            Debug.Print("Main Nspots " & stats_Nspots_Main.ToString)
+            Debug.Print("Main Nspots " & stats_Nspots_Main)
             '*** Nreporters
             queryURL = "http://db1.wspr.live/?query="
             queryURL = queryURL & "SELECT COUNT(DISTINCT rx_sign) as counts FROM wspr.rx "
@@ -363,7 +359,7 @@ Public Class Stats
                     resultStr = Await RQ.runQuery(queryURL)
                     stats_Nspots_Comp = resultStr
                 End If
-                Debug.Print("Comp Nspots " & stats_Nspots_Comp.ToString)
+                Debug.Print("Comp Nspots " & stats_Nspots_Comp)
                 '*** Nreporters
                 queryURL = "http://db1.wspr.live/?query="
                 queryURL = queryURL & "SELECT COUNT(DISTINCT rx_sign) as counts FROM wspr.rx "
@@ -457,20 +453,17 @@ Public Class Stats
 
         ' The count includes the empty new-entry row the grid shows by default. Main alone gives
         ' 2, and Main plus Comp gives 3. Case 4 removes the row just above that placeholder.
-        inputDGV_rows = DGV.Rows.Count
-        Select Case inputDGV_rows
+        Select Case DGV.Rows.Count
             Case 4
                 DGV.Rows.RemoveAt(DGV.Rows.Count - 2)
         End Select
         DGV.Refresh()
-        inputDGV_col = DGV.Rows.Count
-        Select Case inputDGV_col
+        Select Case DGV.Rows.Count
             Case 3
         End Select
         DGV.Refresh()
         Debug.Print(DGV.Rows.Count)
-        counts = DGV.Rows.Count
-        Select Case counts
+        Select Case DGV.Rows.Count
             Case 2
                 ' Column 4 is N-Spots. Moving the current cell off column 0 keeps the selection
                 ' highlight from covering the coloured call-sign cell.
