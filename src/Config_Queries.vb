@@ -835,7 +835,7 @@ Public Class Config_Queries
         SaveINI()
     End Sub
 
-    Private Sub btn_LastTWoWeeks_Click(sender As Object, e As EventArgs) Handles btn_LastTwoWeeks.Click
+    Private Sub btn_LastTwoWeeks_Click(sender As Object, e As EventArgs) Handles btn_LastTwoWeeks.Click
         ' -------------------------------
         ' are dates reloaded ? than do noting
         If sysSet.reloadDates Then Exit Sub
