@@ -109,7 +109,6 @@ Public Class Compare_Spots
         '---------------------------------
         Dim iMain As Integer
         Dim iComp As Integer
-        Dim iNext As Integer
         Dim iMainStart As Integer
         Dim iCompStart As Integer
         ' The first row of each table not yet shown, -1 once all are.
@@ -175,8 +174,6 @@ Public Class Compare_Spots
                 dr1 = WSPRComp_Table_Main.Rows(iMain)
                 spotTime1 = dr1("Time")
             Loop While spotTime1 = spotTimeStr
-
-            iNext = iMain
 
             iMain = iMainStart
             dr1 = WSPRComp_Table_Main.Rows(iMain)
