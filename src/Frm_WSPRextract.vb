@@ -142,7 +142,9 @@ Public Class Frm_WSPRextract
     End Sub
 
     Private Sub PassWordToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PassWordToolStripMenuItem.Click
-        enterPassWord.Show()
+        Using passWordDialog As New enterPassWord
+            passWordDialog.ShowDialog()
+        End Using
     End Sub
 
     Private Sub LicenseCodingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LicenseCodingToolStripMenuItem.Click

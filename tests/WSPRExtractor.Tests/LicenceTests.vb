@@ -43,11 +43,27 @@ Public Class LicenceTests
         Run(Sub()
                 LoadINI()
                 Program.Forms.Frm_WSPRextract.Show()
-                Program.Forms.Frm_WSPRextract.PassWordToolStripMenuItem.PerformClick()
-                Program.Forms.enterPassWord.txt_PassWord.Text = "not the password"
-                ' Leaving the box checks the password.
-                Program.Forms.enterPassWord.CheckBoxShowPassword.Focus()
             End Sub)
+        Dim wndProc = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Try
+            ' Twice: each time a wrong password, then a mouse click on the box beside the field.
+            For attempt As Integer = 1 To 2
+                ' The dialog is modal, so the menu click is posted and the open dialog is driven.
+                Run(Sub() Program.Forms.Frm_WSPRextract.BeginInvoke(New Action(AddressOf Program.Forms.Frm_WSPRextract.PassWordToolStripMenuItem.PerformClick)))
+                Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of enterPassWord)().Any(), 10), "the dialog did not open")
+                Run(Sub()
+                        Dim dialog = Application.OpenForms.OfType(Of enterPassWord)().Single()
+                        Dim box = dialog.CheckBoxShowPassword
+                        dialog.txt_PassWord.Text = "not the password"
+                        ' The mouse button goes down and up on the box, as the window system hands it on.
+                        wndProc.Invoke(box, {Message.Create(box.Handle, &H201, New IntPtr(1), New IntPtr(&H50005))})
+                        wndProc.Invoke(box, {Message.Create(box.Handle, &H202, IntPtr.Zero, New IntPtr(&H50005))})
+                    End Sub)
+                Assert.True(WaitFor(Function() Not Application.OpenForms.OfType(Of enterPassWord)().Any(), 10), "the dialog stayed open")
+            Next
+        Finally
+            Run(Sub() Application.OpenForms.OfType(Of enterPassWord)().ToList().ForEach(Sub(dialog) dialog.Close()))
+        End Try
         Assert.False(LicenseStatus)
         Assert.Equal("DEMO", Run(Function() Program.Forms.Frm_WSPRextract.lbl_licStatus.Text))
     End Sub
